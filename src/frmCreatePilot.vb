@@ -1,0 +1,73 @@
+Imports ShotgunPinboard.ClsRequiredClasses
+
+''' <summary>
+''' Entry form for one crew member at a time; it stays open after each save until Cancel/Done.
+''' </summary>
+Public Class frmCreatePilot
+
+    Private iscrew As Boolean = False
+    Private Pilot As AssignedPilot
+
+    Private Sub frmCreatePilot_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        cbxPrefferedJob.Items.Add(DriverJob.Pilot)
+        cbxPrefferedJob.Items.Add(DriverJob.CoPilot)
+        cbxPrefferedJob.Items.Add(DriverJob.WZO)
+        cbxPrefferedJob.Items.Add(DriverJob.RIO)
+        cbxPrefferedJob.Items.Add(DriverJob.YeahSurePiLOt)
+        cbxPrefferedJob.Items.Add(DriverJob.TheGuyInTheBack)
+        ' Preselecting the first role lets the SelectedIndex check pass without the user choosing
+        ' one.
+        cbxPrefferedJob.SelectedIndex = 0
+    End Sub
+
+    Private Sub SaveBtn_Click(sender As Object, e As EventArgs) Handles SaveBtn.Click
+
+        ' If any field is empty the click does nothing and shows no message.
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
+            btnSaveToDisk.Enabled = False
+            Me.SaveBtn.Enabled = False
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, DriverJob.Pilot, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            frmMainMap.PilotsCreated(Pilot)
+            Me.CallTxt.Text = ""
+            Me.NmTxt.Text = ""
+            ' Reset to the designer's "Lt." default rather than emptied.
+            Me.txbLarpTitle.Text = "Lt."
+            Me.txbPrefferedTailNum.Text = ""
+        End If
+
+    End Sub
+
+    Private Sub CancelBtn_Click_1(sender As Object, e As EventArgs) Handles CancelBtn.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnSaveToDisk_Click(sender As Object, e As EventArgs) Handles btnSaveToDisk.Click
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
+            SaveBtn.Enabled = False
+            btnSaveToDisk.Enabled = False
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, DriverJob.Pilot, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            ' Unlike the plan-only save, title and tail number are kept for the next entry.
+            Me.CallTxt.Text = ""
+            Me.NmTxt.Text = ""
+            frmMainMap.PilotsCreated(Pilot, True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Any edit re-enables both save buttons, including the clearing that follows a save.
+    ''' </summary>
+    Private Sub CallTxt_TextChanged(sender As Object, e As EventArgs) Handles CallTxt.TextChanged
+        SaveBtn.Enabled = True
+        btnSaveToDisk.Enabled = True
+    End Sub
+
+    Private Sub NmTxt_TextChanged(sender As Object, e As EventArgs) Handles NmTxt.TextChanged
+        SaveBtn.Enabled = True
+        btnSaveToDisk.Enabled = True
+    End Sub
+
+    Private Sub txbPrefferedTailNum_TextChanged(sender As Object, e As EventArgs) Handles txbPrefferedTailNum.TextChanged
+        SaveBtn.Enabled = True
+        btnSaveToDisk.Enabled = True
+    End Sub
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmMainMap
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FuelCapLbl As Label
+    Friend WithEvents SpeedInTb As TextBox
+    Friend WithEvents RangeLbl As Label
+    Friend WithEvents TimerLbl As Label
+    Friend WithEvents TimerBtn As Button
+    Friend WithEvents PPHTb As TextBox
+    Friend WithEvents lblPPH As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents LegCBx As ComboBox
+    Friend WithEvents FinalizeBtn As Button
+    Friend WithEvents CurFuelTb As TextBox
+    Friend WithEvents ZoomOutBtn As Button
+    Friend WithEvents ZoominBtn As Button
+    Friend WithEvents PPMLbl As Label
+    Friend WithEvents BottomMenuGb As GroupBox
+    Friend WithEvents TOWeightLbl As Label
+    Friend WithEvents CeilingLbl As Label
+    Friend WithEvents MaxSpLbl As Label
+    Friend WithEvents CruiseLbl As Label
+    Friend WithEvents UseRulerBtn As Button
+    Friend WithEvents StartFlightPlanBtn As Button
+    Friend WithEvents EAAToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EForcesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EnemyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FForcesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FAAToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FriendlyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RadarSpikeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SmokeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContactToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EditRulerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RulerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RightClickContextMenu As ContextMenuStrip
+    Friend WithEvents Label3 As Label
+    Friend WithEvents RightMenuGb As GroupBox
+    Friend WithEvents LoadMapAndDataToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As ToolStripSeparator
+    Friend WithEvents SaveMapAndDataToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
+    Friend WithEvents ChooseMapToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LoadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As ToolStripSeparator
+    Friend WithEvents ClearMapToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MainFormMenuStrip As MenuStrip
+    Friend WithEvents AircaftToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PilotToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CreatePilotToolStripMenuItem As ToolStripMenuItem
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmMainMap
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LoadToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AirFieldEditRightClickContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem23 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem24 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem25 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem27 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddAirfieldToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddAirfieldWaypointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteLastAirfieldToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteLastAirfieldWaypointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chbAirfieldView As System.Windows.Forms.CheckBox
+    Friend WithEvents chbAfWithWpt As System.Windows.Forms.CheckBox
+    Friend WithEvents chbMapRelatedWaypoints As System.Windows.Forms.CheckBox
+    Friend WithEvents RemoveDivertFromLegToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chbWptAndLegData As System.Windows.Forms.CheckBox
+    Friend WithEvents CmbMissionPlanDataSelector As System.Windows.Forms.ComboBox
+    Friend WithEvents AddMapPOIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadCustomAircraftToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveOnlyMapAndDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadOnlyMapAndMapDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapWaypointTextbox As System.Windows.Forms.TextBox
+    Friend WithEvents txbMapConcept As System.Windows.Forms.TextBox
+    Friend WithEvents chbMapConcepts As System.Windows.Forms.CheckBox
+    Friend WithEvents AddMapNotesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewPlatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePilotRosterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadPilotRosterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
