@@ -119,6 +119,20 @@ Public Class ClsRequiredClasses
         Purple
         Beige
     End Enum
+
+    ' The main window's mode requests take these as their CallFrom and intent numbers.
+    Public Enum CurrentDisplayMode
+        LookingAtGroundFacts = 0
+        EditingAirfields = 1
+    End Enum
+
+    Public Enum CurrentEditMode
+        ApplyingRunways = 1
+    End Enum
+
+    Public Enum CurrentGroundMode
+        lookingatmaminstallations = 1
+    End Enum
 #Region "GrounForce and AirForce Classes"
     ''' <summary>
     ''' Members take numbers from 0 in declaration order, and saved legs and waypoints store those

@@ -630,10 +630,9 @@ Public Class frmEditAirfields
     Private Sub btnDeletAirWpt_Click(sender As Object, e As EventArgs) Handles btnDeletAirWpt.Click
         ' Needs both an airfield and a waypoint selected; with either index at -1 this throws.
         AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.RemoveAt(cmbAFWaypointList.SelectedIndex)
-        EditWaypointpBox.Refresh()
-        DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
         rePopulateCore()
         rePopulateDependants()
+        DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
 
 
     End Sub
@@ -682,13 +681,41 @@ Public Class frmEditAirfields
             dblclick = New Point(xcalc, ycalc) 'THATS THE LOCATION for 'dblclick'!
 
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Add((New AirFieldWaypoint(dblclick, cmbAirfieldList.SelectedIndex)))
-            DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
             rePopulateCore()
             rePopulateDependants()
+            DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
 
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Draws the airfield at index into the preview's image, centred in the box at map scale as
+    ''' DrawAirfieldsOnMap draws it, with the waypoint selected in cmbAFWaypointList highlighted.
+    ''' </summary>
+    Sub DrawAirfieldNoWaypointChanges(index As Integer)
+        If index < 0 Then Exit Sub
+        Dim Airfield As AirFields = AirfieldsOnMap.Item(index)
+        Dim middle As Point = New Point((EditWaypointpBox.Width / 2), (EditWaypointpBox.Height / 2))
+        Dim Offset As Point = New Point(middle.X - Airfield.ThisMapItemLocation.X, middle.Y - Airfield.ThisMapItemLocation.Y)
+        Dim MyPoint As Point
+        Using G As Graphics = Graphics.FromImage(EditWaypointpBox.Image)
+            G.DrawRectangle(RunwayPen, New Rectangle(middle.X - 5, middle.Y - 3, 20, 2))
+            G.DrawString(Airfield.DetailString, MapObjectFont, FriendlyBrush, New Point(middle.X + 20, middle.Y - 30))
+            For T = 0 To Airfield.EntryAndExitPoints.Count - 1
+                MyPoint = Airfield.EntryAndExitPoints(T).MyPoint
+                MyPoint.Offset(Offset)
+                Dim Diamond() As Point = {New Point(MyPoint.X, MyPoint.Y - 5), New Point(MyPoint.X + 5, MyPoint.Y), New Point(MyPoint.X, MyPoint.Y + 5), New Point(MyPoint.X - 5, MyPoint.Y)}
+                G.DrawPolygon(OutlinePen, Diamond)
+                G.DrawPolygon(If(T = cmbAFWaypointList.SelectedIndex, SelectedRunwayPen, RunwayPen), Diamond)
+                MyPoint.X = MyPoint.X + 10
+                G.DrawString(Airfield.EntryAndExitPoints(T).WaypointDetailsOnMap, MapObjectFont, FriendlyBrush, MyPoint)
+                MyPoint.Y = MyPoint.Y + 10
+                G.DrawString(Airfield.EntryAndExitPoints(T).Name, MapObjectFont, FriendlyBrush, MyPoint)
+            Next
+        End Using
+        EditWaypointpBox.Invalidate()
     End Sub
 
     Private Sub EditWaypointpBox_MouseDown(sender As Object, e As MouseEventArgs) Handles EditWaypointpBox.MouseDown
