@@ -4,8 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs the program's forms on one UI thread with a message loop, as the program runs them.
-''' Message boxes are answered OK and their text kept in Messages; a file dialog is answered with
-''' the next path in FilesToChoose (or cancelled when it is empty).
+''' Message boxes are answered with their first button (OK, Yes) and their text kept in Messages;
+''' a file dialog is answered with the next path in FilesToChoose, or cancelled when it is empty.
 ''' </summary>
 Public Module Ui
     Private Host As Form
@@ -30,12 +30,21 @@ Public Module Ui
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        Const Hidden = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim Kind As String = Open.GetType().Name
-            If Kind.Contains("MessageBox") Then
-                Messages.Add(String.Join(" ", Open.Controls.Cast(Of Control).Select(Function(c) c.Text)) & " " & Open.Text)
-                Open.DialogResult = DialogResult.OK
-                Open.Close()
+            Dim Kind As Type = Open.GetType()
+            If Kind.Name = "MessageBoxForm" Then
+                Messages.Add(Kind.GetField("msgbox_text", Hidden).GetValue(Open))
+                CType(Kind.GetField("buttons", Hidden).GetValue(Open), Button())(0).PerformClick()
+            ElseIf Kind.Name = "DialogForm" Then
+                Dim Dialog As Object = Kind.GetField("owner", Hidden).GetValue(Open)
+                If FilesToChoose.Count = 0 Then
+                    Open.Close()
+                Else
+                    Dim DialogKind As Type = GetType(FileDialog)
+                    CType(DialogKind.GetField("fileNameComboBox", Hidden).GetValue(Dialog), ComboBox).Text = FilesToChoose.Dequeue()
+                    CType(DialogKind.GetField("openSaveButton", Hidden).GetValue(Dialog), Button).PerformClick()
+                End If
             End If
         Next
     End Sub
@@ -56,6 +65,18 @@ Public Module Ui
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
 
+    ''' <summary>Runs the function on the UI thread and returns its value.</summary>
+    Public Function OnUi(Of T)(Action As Func(Of T)) As T
+        Dim Result As T
+        Run(Sub() Result = Action())
+        Return Result
+    End Function
+
+    ''' <summary>The program's default form instances; they belong to the UI thread.</summary>
+    Friend Function Forms() As ShotgunPinboard.My.MyProject.MyForms
+        Return OnUi(Function() ShotgunPinboard.My.MyProject.Forms)
+    End Function
+
     ''' <summary>Lets the UI thread handle what is queued (paints, timers) for a moment.</summary>
     Public Sub Pump(Optional Milliseconds As Integer = 200)
         Dim Until As Date = Now.AddMilliseconds(Milliseconds)
@@ -66,16 +87,57 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Puts the pointer at Where in the control and raises its mouse event Kind ("Down", "Move",
+    ''' "Up") as the mouse would; the program reads the pointer's own position.
+    ''' </summary>
+    Public Sub Mouse(Target As Control, Kind As String, Where As Point, Optional Buttons As MouseButtons = MouseButtons.Left)
+        Run(Sub()
+                Cursor.Position = Target.PointToScreen(Where)
+                GetType(Control).GetMethod("OnMouse" & Kind, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New MouseEventArgs(Buttons, 1, Where.X, Where.Y, 0)})
+            End Sub)
+    End Sub
+
+    ''' <summary>A right click at Where, as it is pressed before a context menu opens.</summary>
+    Public Sub RightClick(Target As Control, Where As Point)
+        Mouse(Target, "Down", Where, MouseButtons.Right)
+        Mouse(Target, "Up", Where, MouseButtons.Right)
+    End Sub
+
+    ''' <summary>A bitmap of the given size, saved as a file, that the tests load as a map.</summary>
+    Public Function MakeImage(Width As Integer, Height As Integer, Optional Name As String = "map.bmp") As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests")
+        Directory.CreateDirectory(Folder)
+        Dim File As String = Path.Combine(Folder, Name)
+        Using Picture As New Bitmap(Width, Height)
+            Using G As Graphics = Graphics.FromImage(Picture)
+                G.Clear(Color.LightSteelBlue)
+            End Using
+            Picture.Save(File, Imaging.ImageFormat.Bmp)
+        End Using
+        Return File
+    End Function
+
+    ''' <summary>A fresh main window with a map of the given size loaded by Load Map (Image Only).</summary>
+    Public Function MainWindowWithMap(Optional Width As Integer = 1600, Optional Height As Integer = 1200) As frmMainMap
+        Dim Main = NewMainWindow()
+        FilesToChoose.Enqueue(MakeImage(Width, Height))
+        Run(Sub() Main.ChooseMapToolStripMenuItem.PerformClick())
+        Pump()
+        Return Main
+    End Function
+
+    ''' <summary>
     ''' Disposes every default instance, then shows a fresh main window as the program starts it.
     ''' </summary>
     Public Function NewMainWindow() As frmMainMap
         Dim Main As frmMainMap = Nothing
         Run(Sub()
-                Dim Forms = ShotgunPinboard.My.MyProject.Forms
-                For Each Prop In Forms.GetType().GetProperties()
-                    If GetType(Form).IsAssignableFrom(Prop.PropertyType) Then Prop.SetValue(Forms, Nothing)
+                Dim Instances = ShotgunPinboard.My.MyProject.Forms
+                For Each Prop In Instances.GetType().GetProperties()
+                    If GetType(Form).IsAssignableFrom(Prop.PropertyType) Then Prop.SetValue(Instances, Nothing)
                 Next
                 Messages.Clear()
+                FilesToChoose.Clear()
                 Main = ShotgunPinboard.My.MyProject.Forms.frmMainMap
                 Main.Show()
             End Sub)
