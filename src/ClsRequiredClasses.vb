@@ -1898,7 +1898,7 @@ Public Class ClsRequiredClasses
             'me2 is in degrees from start point to end point
             me2 += 90
             If me2 < 0 Then
-                me2 = me2 + 359
+                me2 = me2 + 360
             End If
 
 
@@ -1915,7 +1915,7 @@ Public Class ClsRequiredClasses
             ' Same rule as the Leg overload: 0 is up the image, and the angle grows clockwise.
             me2 += 90
             If me2 < 0 Then
-                me2 = me2 + 359
+                me2 = me2 + 360
             End If
 
 
@@ -2005,8 +2005,10 @@ Public Class ClsRequiredClasses
             Me.MapItemLocation = LocationOnMap
             Me.type = OType
             ' This overload always labels the item as Smoke, whatever OType says, and leaves
-            ' CastAsType at NA.
+            ' CastAsType at NA. The item is the smoke's colour, which DrawObjectsOnMap reads as
+            ' SmokeBrush.
             Descriptor = "Smoke " & Des
+            Brush = CType(ItemOnMap, BrushColour)
 
         End Sub
 

@@ -161,8 +161,8 @@ Partial Public Class frmMainMap
     '################################        Form size constants                              ################################
     Dim MainFormOriginalW As Integer = 1291  '    1291                    
     Dim MainFormOriginalH As Integer = 719          '    719
-    Dim CurrentFormW As Integer = 1291                 '    1291
-    Dim CurrentFormH As Integer = 719
+    Dim CurrentFormW As Integer = 0 ' taken from the window's own size when it loads
+    Dim CurrentFormH As Integer = 0
 
 
     'Variables for calculating how far the ruler should be on the map
@@ -217,6 +217,8 @@ Partial Public Class frmMainMap
     Private Sub frmMainMap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DG = New clsGlobalDeets
         DG.AppLocationString = Application.StartupPath
+        CurrentFormW = Me.Width
+        CurrentFormH = Me.Height
 
         If System.IO.Directory.Exists(DG.SavedPackagesFullpath) Then 'check if data directory already exists, otherwise create it
         Else

@@ -277,7 +277,7 @@ Partial Public Class frmMainMap
                         mypoint.Y = mypoint.Y - 20
                         If chbViewZulu.Checked = True Then
 
-                            myGraphics.DrawString("Est TOA:" & AllMissionflightplans.ListOfAllPlans(C).LegsList(D).TotalTOA & " at Zulu Time " & AllMissionflightplans.ListOfAllPlans(C).LegsList(D).TotalTOA + ThisAircraftFP.ZuluTime, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
+                            myGraphics.DrawString("Est TOA:" & AllMissionflightplans.ListOfAllPlans(C).LegsList(D).TotalTOA & " at Zulu Time " & AllMissionflightplans.ListOfAllPlans(C).LegsList(D).TotalTOA + AllMissionflightplans.ListOfAllPlans(C).ZuluTime, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
                         Else
                             myGraphics.DrawString("Est TOA:" & AllMissionflightplans.ListOfAllPlans(C).LegsList(D).TotalTOA, DefaultMapObjectFont, DefaultFlightplanBrush, mypoint)
 

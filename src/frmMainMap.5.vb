@@ -544,12 +544,13 @@ Partial Public Class frmMainMap
                 End If
             Next
         End If
-        ' This must run after LegsList and AirfieldsOnMap have been rescaled, because each divert
-        ' leg is rebuilt from a leg's SecondWaypoint and an airfield location. WhereDidYouComeFrom
-        ' must be a valid LegsList index and WhereDidYouGo a valid AirfieldsOnMap index, or this
-        ' throws.
+        ' This must run after LegsList has been rescaled, because each divert leg is rebuilt in
+        ' place from its leg's SecondWaypoint to its own end (airfield, airfield waypoint or open
+        ' spot) scaled like every other point. WhereDidYouComeFrom must be a valid LegsList index.
         For I = 0 To ThisAircraftFP.DivertLegsList.Count - 1
-            ThisAircraftFP.DivertLegsList(I) = CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.DivertLegsList(I).WhereDidYouComeFrom).SecondWaypoint, AirfieldsOnMap(ThisAircraftFP.DivertLegsList(I).WhereDidYouGo).ThisMapItemLocation)
+            Dim Divert As FlightLeg = ThisAircraftFP.DivertLegsList(I)
+            Divert.LegDivertLocation = New Point(Divert.SecondWaypoint.X + (Divert.SecondWaypoint.X * percentdiffX), Divert.SecondWaypoint.Y + (Divert.SecondWaypoint.Y * percentdiffY))
+            CalculateDistanceAndBearingMovingWaypoints(Divert, ThisAircraftFP.LegsList(Divert.WhereDidYouComeFrom).SecondWaypoint, Divert.LegDivertLocation)
         Next
         SafelyRefreshMapPbox(True)
     End Sub

@@ -130,10 +130,12 @@ Partial Public Class frmMainMap
             Next
         End If
 
-        ' This must run after the airfields and legs above have moved. Each divert leg is rebuilt
-        ' from the end waypoint of its source leg to its airfield's new location.
+        ' This must run after the legs above have moved. Each divert leg is rebuilt in place from
+        ' the end waypoint of its source leg to its own end, scaled like every other point.
         For DivertWc As Integer = 0 To ThisAircraftFP.DivertLegsList.Count - 1
-            ThisAircraftFP.DivertLegsList(DivertWc) = CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.DivertLegsList(DivertWc).WhereDidYouComeFrom).SecondWaypoint, AirfieldsOnMap(ThisAircraftFP.DivertLegsList(DivertWc).WhereDidYouGo).ThisMapItemLocation)
+            Dim Divert As FlightLeg = ThisAircraftFP.DivertLegsList(DivertWc)
+            Divert.LegDivertLocation = New Point(CInt(Divert.SecondWaypoint.X - Divert.SecondWaypoint.X * ReducedByX), CInt(Divert.SecondWaypoint.Y - Divert.SecondWaypoint.Y * ReducedByY))
+            CalculateDistanceAndBearingMovingWaypoints(Divert, ThisAircraftFP.LegsList(Divert.WhereDidYouComeFrom).SecondWaypoint, Divert.LegDivertLocation)
         Next
 
         SafelyRefreshMapPbox(True)
@@ -331,11 +333,11 @@ Partial Public Class frmMainMap
             Dim SearchForAircraft As Boolean = True
             Dim AircraftListctr As Integer = 0
 
-            While SearchForAircraft Or AircraftListctr < AllAircraft.Count - 1
+            While SearchForAircraft And AircraftListctr < AllAircraft.Count
                 ' Entries read either "Name Nato" or "Name Nato Callsign", so both forms are
                 ' accepted.
                 If Mychoice.ClickedItem.Text = AllAircraft(AircraftListctr).Name & " " & AllAircraft(AircraftListctr).Nato Or Mychoice.ClickedItem.Text = AllAircraft(AircraftListctr).Name & " " & AllAircraft(AircraftListctr).Nato & " " & AllAircraft(AircraftListctr).AirCraftCallsign Then
-                    ThisAircraftFP.Aircraft = AllAircraft(AircraftListctr)
+                    ThisAircraftFP.Aircraft = CType(AllAircraft(AircraftListctr).CreateClone(), Aircraft)
                     AircraftSelected()
                     SearchForAircraft = False
 
@@ -532,7 +534,7 @@ Partial Public Class frmMainMap
         ClearMap()
     End Sub
     ''' <summary>
-    ''' New empty lists replace the plan, the pilots, the map objects and concepts, and the
+    ''' New empty lists replace the plan, the pilots, the map objects, concepts and POIs, and the
     ''' airfields. The leg selector is emptied too.
     ''' </summary>
     Public Sub ClearMap()
@@ -544,6 +546,7 @@ Partial Public Class frmMainMap
         ThisFlightPlan = New List(Of FlightLeg)
         MapObjects = New List(Of MapObject)
         MapConcepts = New List(Of MapConcept)
+        MapWaypoints = New List(Of MapWaypoint)
         AirfieldsOnMap = New List(Of AirFields)
         LegCBx.Items.Clear()
         CompleteRequestReadyMode(0, 1)

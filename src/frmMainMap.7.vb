@@ -290,6 +290,8 @@ Partial Public Class frmMainMap
         ' growth of 0. Example: width 1000 going to 900 gives WChangeNumr -1 and WChangeAmount
         ' 100.
         Dim WChangeAmount, WChangeNumr, HChangeAmount, HChangeNumr As Integer
+        ' Until the window loads, the designer and the font scaling place the panels themselves.
+        If CurrentFormW = 0 Then Exit Sub
         If Me.Width < CurrentFormW Then
             WChangeAmount = CurrentFormW - Me.Width
             WChangeNumr = -1

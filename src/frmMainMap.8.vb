@@ -25,6 +25,7 @@ Partial Public Class frmMainMap
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg = True
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).AmIADivertLeg = True
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).CottonEyeJoe = AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).DetailString
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfeildCollision.WhereIsIt
 
 
         ElseIf DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
@@ -44,6 +45,7 @@ Partial Public Class frmMainMap
             Dim waypointstring As String = "Waypoint Selected " & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).Name & " " & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).DetailString & vbNewLine & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).WaypointDetailsOnMap
 
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).CottonEyeJoe = waypointstring
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfeildCollision.WhereIsIt
 
         Else
             If ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg.Equals(False) Then

@@ -77,6 +77,22 @@ Public Module Ui
         Return OnUi(Function() ShotgunPinboard.My.MyProject.Forms)
     End Function
 
+    ''' <summary>Reads a field that the window keeps to itself (its plan, ruler, map lists).</summary>
+    Public Function Peek(Target As Object, Name As String) As Object
+        Return OnUi(Function() Target.GetType().GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Target))
+    End Function
+
+    ''' <summary>Right-clicks the map at Where and picks Item from the menu that opens there.</summary>
+    Public Sub RightClickAndChoose(Main As frmMainMap, Where As Point, Item As ToolStripItem)
+        RightClick(Main.MapPbox, Where)
+        Run(Sub()
+                Item.PerformClick()
+                ' A click of the mouse also tells the context menu (ItemClicked); PerformClick does not under Mono.
+                Dim Menu = TryCast(Item.Owner, ContextMenuStrip)
+                If Menu IsNot Nothing Then GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Menu, {New ToolStripItemClickedEventArgs(Item)})
+            End Sub)
+    End Sub
+
     ''' <summary>Lets the UI thread handle what is queued (paints, timers) for a moment.</summary>
     Public Sub Pump(Optional Milliseconds As Integer = 200)
         Dim Until As Date = Now.AddMilliseconds(Milliseconds)
@@ -97,10 +113,10 @@ Public Module Ui
             End Sub)
     End Sub
 
-    ''' <summary>A right click at Where, as it is pressed before a context menu opens.</summary>
+    ''' <summary>The pointer moved to Where and the press of a right click, before its menu opens.</summary>
     Public Sub RightClick(Target As Control, Where As Point)
+        Mouse(Target, "Move", Where, MouseButtons.None)
         Mouse(Target, "Down", Where, MouseButtons.Right)
-        Mouse(Target, "Up", Where, MouseButtons.Right)
     End Sub
 
     ''' <summary>A bitmap of the given size, saved as a file, that the tests load as a map.</summary>
