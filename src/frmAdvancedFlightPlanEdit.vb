@@ -58,9 +58,8 @@ Public Class frmAdvancedFlightPlanEdit
             Else
                 lblHasDivert.Text = ("Has an Emergency divert point: " & "NO")
             End If
-            ' Changing Checked here raises cbxRefillOnLeg_CheckedChanged, but only when the value
-            ' differs from the previously shown leg. That handler rewrites this leg's FuelAtStart
-            ' and RetainFuelifNotRefuelling, so just selecting a leg can change its fuel data.
+            ' Only the user's own click on the tick box (cbxRefillOnLeg_CheckedChanged) changes fuel
+            ' data; setting Checked here just shows the leg.
             If ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).RefuellingatEndOfLeg = True Then
                 cbxRefillOnLeg.Checked = True
             Else
@@ -154,16 +153,6 @@ Public Class frmAdvancedFlightPlanEdit
                 LblAircraft.Text = "Aircraft: " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Name & " " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).WhatKindOfCrew.ToString
             End If
 
-            '..Dont bother working out what pilots can use the radio, thats what the cheatsheet is for
-            If Not IsNothing(ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels) AndAlso ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.Count > 0 Then
-                ' Item i in cmbRadioFreqList stands for PilotRadioChannels(i).
-                ' cmbRadioFreqList_SelectedIndexChanged and btnDeleteAirRadio_Click index the list
-                ' by combo position.
-                For RCbit As Integer = 0 To ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.Count - 1
-                    cmbRadioFreqList.Items.Add(ThisAircraftFP.Aircraft.Pilot.WhatNumberInFormation & " " & ThisAircraftFP.Aircraft.Pilot.PilotRadioChannels(RCbit).Frequency & " " & ThisAircraftFP.Aircraft.Pilot.PilotRadioChannels(RCbit).Channel)
-                Next
-                cmbRadioFreqList.SelectedItem = 0
-            End If
             'options need to be started before the drivers are popped up due to an error
             If ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).WhatKindOfCrew.Equals(ClsRequiredClasses.CrewinAircraft.SingleSeat) = True Then
                 ' Only SingleSeat turns these controls off. The other crew types only turn
@@ -200,7 +189,6 @@ Public Class frmAdvancedFlightPlanEdit
                 For Bib As Integer = 0 To ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew.Count - 1
                     cmbSelectMultiCrewPosition.Items.Add(ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew(Bib).Callsign & " " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew(Bib).PilotFormalName)
                 Next
-                cmbSelectMultiCrewPosition.SelectedItem = 0
             End If
         Else
             GroupBox1.Enabled = False
@@ -214,7 +202,6 @@ Public Class frmAdvancedFlightPlanEdit
 
                 cmbRosterList.Items.Add(Roster(RPbit).Callsign & " " & Roster(RPbit).PilotFormalName & " Preffered Tail Number " & Roster(RPbit).TailNumber)
             Next
-            cmbRosterList.SelectedItem = 1
         End If
 
         ' This display box is disabled, so the count cannot be edited here.
@@ -362,11 +349,9 @@ Public Class frmAdvancedFlightPlanEdit
             Close()
         End Try
 
-        If cmbRosterList.Items.Count > 0 Then
-            cmbRosterList.SelectedItem = 1
-        End If
+        ' The role lists are filled by now, so the selected aircraft's crew and roles are shown again.
         If cmbWhatAircraftToEdit.Items.Count > 0 Then
-            cmbWhatAircraftToEdit.SelectedItem = 1
+            cmbWhatAircraftToEdit_SelectedIndexChanged(cmbWhatAircraftToEdit, EventArgs.Empty)
         End If
         txbZuluTime.Text = ThisAircraftFP.ZuluTime
 
@@ -525,10 +510,10 @@ Public Class frmAdvancedFlightPlanEdit
         If e.KeyChar = vbCr Then TrackEditsAndSENDIT(1)
     End Sub
     ''' <summary>
-    ''' The leg is changed only in ThisAircraftFP. Enabling the save button leaves the push to
-    ''' TrackEditsAndSENDIT.
+    ''' Runs on the user's click, after the tick has changed. The leg is changed only in
+    ''' ThisAircraftFP. Enabling the save button leaves the push to TrackEditsAndSENDIT.
     ''' </summary>
-    Private Sub cbxRefillOnLeg_CheckedChanged(sender As Object, e As EventArgs) Handles cbxRefillOnLeg.CheckedChanged
+    Private Sub cbxRefillOnLeg_CheckedChanged(sender As Object, e As EventArgs) Handles cbxRefillOnLeg.Click
         If ThisAircraftFP.HasAircraft = True Then
             btnSaveLegEdit.Enabled = True
             If cbxRefillOnLeg.Checked = True Then
@@ -584,6 +569,7 @@ Public Class frmAdvancedFlightPlanEdit
     ''' Needs a frequency selected; RemoveAt(-1) throws.
     ''' </summary>
     Private Sub btnDeleteAirRadio_Click(sender As Object, e As EventArgs) Handles btnDeleteAirRadio.Click
+        If ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels(cmbRadioFreqList.SelectedIndex) Is ThisAircraftFP.FlightsExternalRadioContactFreqNum Then ThisAircraftFP.FlightsExternalRadioContactFreqNum = Nothing
         ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.RemoveAt(cmbRadioFreqList.SelectedIndex)
         frmMainMap.SENDIT(ThisAircraftFP, True)
         txbRadioChannel.Text = ""
@@ -710,11 +696,20 @@ Public Class frmAdvancedFlightPlanEdit
     End Sub
 
     ''' <summary>
-    ''' RedoFormContent selects the first aircraft before it fills CmbPilotRole. On the first load
-    ''' the role combos are empty and the SelectedIndex assignments below would throw, so nothing is
-    ''' shown until a later reload or selection.
+    ''' RedoFormContent selects the first aircraft before it fills CmbPilotRole, so the role boxes
+    ''' are filled only when it calls this again at its end, or on a later selection.
     ''' </summary>
     Private Sub cmbWhatAircraftToEdit_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbWhatAircraftToEdit.SelectedIndexChanged
+        '..Dont bother working out what pilots can use the radio, thats what the cheatsheet is for
+        cmbRadioFreqList.Items.Clear()
+        If Not IsNothing(ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels) AndAlso ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.Count > 0 Then
+            ' Item i in cmbRadioFreqList stands for PilotRadioChannels(i) of the selected aircraft.
+            ' cmbRadioFreqList_SelectedIndexChanged and btnDeleteAirRadio_Click index the list
+            ' by combo position.
+            For RCbit As Integer = 0 To ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.Count - 1
+                cmbRadioFreqList.Items.Add(ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.WhatNumberInFormation & " " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels(RCbit).Frequency & " " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels(RCbit).Channel)
+            Next
+        End If
         If CmbPilotRole.Items.Count <> 0 Then
             TxbPilotName.Text = ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.Callsign
             txbPilotFormal.Text = ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotFormalName
@@ -739,7 +734,6 @@ Public Class frmAdvancedFlightPlanEdit
                 For BI As Integer = 0 To ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew.Count - 1
                     cmbSelectMultiCrewPosition.Items.Add(ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew(BI).Callsign & " " & ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew(BI).PilotFormalName)
                 Next
-                cmbSelectMultiCrewPosition.SelectedItem = 0
             End If
             txbTailNumber.Text = ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.TailNumber
         End If

@@ -11,10 +11,12 @@ Public Module Ui
     Private Host As Form
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly FilesToChoose As New Queue(Of String)
+    Private ReadOnly Failures As New List(Of Exception)
 
     Private Sub Start()
         Dim Ready As New ManualResetEvent(False)
         Dim UiThread As New Thread(Sub()
+                                   AddHandler Application.ThreadException, Sub(s, e) Failures.Add(e.Exception)
                                    Host = New Form()
                                    Dim Handle = Host.Handle
                                    Dim Watch As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -55,13 +57,16 @@ Public Module Ui
             If Host Is Nothing Then Start()
         End SyncLock
         Dim Failure As Exception = Nothing
-        Host.Invoke(New MethodInvoker(Sub()
-                                          Try
-                                              Action()
-                                          Catch ex As Exception
-                                              Failure = ex
-                                          End Try
-                                      End Sub))
+        Dim Done = Host.BeginInvoke(New MethodInvoker(Sub()
+                                                          Try
+                                                              Action()
+                                                          Catch ex As Exception
+                                                              Failure = ex
+                                                          End Try
+                                                      End Sub))
+        ' A window left waiting for an answer fails the test rather than holding the run.
+        If Not Done.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program's window did not answer in time")
+        If Failure Is Nothing AndAlso Failures.Count > 0 Then Failure = Failures(0) : Failures.Clear()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
 
