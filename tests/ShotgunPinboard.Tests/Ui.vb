@@ -56,6 +56,10 @@ Public Module Ui
         SyncLock Messages
             If Host Is Nothing Then Start()
         End SyncLock
+        If Not Host.InvokeRequired Then
+            Action()
+            Return
+        End If
         Dim Failure As Exception = Nothing
         Dim Done = Host.BeginInvoke(New MethodInvoker(Sub()
                                                           Try
@@ -65,7 +69,7 @@ Public Module Ui
                                                           End Try
                                                       End Sub))
         ' A window left waiting for an answer fails the test rather than holding the run.
-        If Not Done.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program's window did not answer in time")
+        If Not Done.AsyncWaitHandle.WaitOne(20000) Then Throw New TimeoutException("The program's window did not answer in time")
         If Failure Is Nothing AndAlso Failures.Count > 0 Then Failure = Failures(0) : Failures.Clear()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
