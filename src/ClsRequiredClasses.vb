@@ -3321,7 +3321,10 @@ Public Class MissionFlightPlan
             Dim SameLevelFlag As Boolean = False
 
             For h As Integer = 0 To ZuluRadioTakeoffTimingList.Count - 1
+                ' Pass h lets in every plan not yet listed whose time is at most the h-th earliest.
+                Timing = ZuluRadioTakeoffTimingList.Select(Function(z) z.WhenInZulu).OrderBy(Function(t) t).ElementAt(h)
                 For i As Integer = 0 To ZuluRadioTakeoffTimingList.Count - 1
+                    SameLevelFlag = False
                     If ZuluRadioTakeoffTimingList(i).WhenInZulu <= Timing Then
                         'if level 0 is 0, take original value 0 and look through 1 to end for 0
                         For j As Integer = 1 To ZuluLevelCollator.Count - 1
@@ -3329,6 +3332,8 @@ Public Class MissionFlightPlan
                                 SameLevelFlag = True
                             End If
                         Next
+                    Else
+                        SameLevelFlag = True
                     End If
 
                     If Not SameLevelFlag Then
