@@ -24,7 +24,7 @@ Public Class frmAddEditPlates
                 ' Stored plates are relative paths that begin at the "Saved Packages" folder, so
                 ' "Saved Packages\Nevada\Plates\ils.png" loads from that folder under
                 ' StartSearchIn.
-                pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                 lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
             Catch ex As Exception
                 MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -44,7 +44,7 @@ Public Class frmAddEditPlates
             If ViewPos >= (Airfield.AirfieldPlates.Count - 1) Then
                 ViewPos = 0
                 Try
-                    pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                    pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                     lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -53,7 +53,7 @@ Public Class frmAddEditPlates
             Else
                 ViewPos += 1
                 Try
-                    pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                    pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                     lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -72,7 +72,7 @@ Public Class frmAddEditPlates
             If ViewPos > 0 Then
                 ViewPos -= 1
                 Try
-                    pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                    pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                     lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -81,7 +81,7 @@ Public Class frmAddEditPlates
             Else
                 ViewPos = Airfield.AirfieldPlates.Count - 1
                 Try
-                    pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                    pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                     lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -109,7 +109,7 @@ Public Class frmAddEditPlates
             End If
             If Airfield.AirfieldPlates.Count > 0 Then
                 Try
-                    pbPlateView.Load(StartSearchIn & Airfield.AirfieldPlates.Item(ViewPos))
+                    pbPlateView.Load(PlateFile(Airfield.AirfieldPlates.Item(ViewPos)))
                     lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
@@ -141,7 +141,7 @@ Public Class frmAddEditPlates
                 ' match). "C:\Data\Saved Packages\Nevada\ils.png" becomes "Saved
                 ' Packages\Nevada\ils.png". With no such segment, sTempNum stays 0 and the whole
                 ' path is kept.
-                stemp = Split(fd.FileName, "\", -1)
+                stemp = Split(fd.FileName.Replace(IO.Path.DirectorySeparatorChar, "\"c), "\", -1)
                 For i As Integer = 0 To stemp.Count - 1
                     If stemp(i).Equals("Saved Packages") Then
                         sTempNum = i
@@ -162,6 +162,7 @@ Public Class frmAddEditPlates
                 Airfield.AirfieldPlates.Add(SaveString)
                 ' Save is enabled only after a plate is added; removing alone does not enable it.
                 btnSave.Enabled = True
+                ViewPos = Airfield.AirfieldPlates.Count - 1
                 lblOneOf.Text = (ViewPos + 1) & " of " & Airfield.AirfieldPlates.Count
                 lblLocation.Text = Airfield.AirfieldPlates.Item(ViewPos)
             End If
@@ -176,6 +177,14 @@ Public Class frmAddEditPlates
         frmEditAirfields.IhaveEditedAnAirfield(Airfield, WhichAirfieldPlateEdit)
         lblLocation.Text = "Saved"
     End Sub
+
+    ''' <summary>
+    ''' The plate's file. Stored plates keep "\" between folders, which Mono would read as part of
+    ''' a file name, so it becomes this system's separator.
+    ''' </summary>
+    Private Function PlateFile(Plate As String) As String
+        Return (StartSearchIn & Plate).Replace("\"c, IO.Path.DirectorySeparatorChar)
+    End Function
 
     Private Sub frmAddEditPlates_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         GC.Collect()

@@ -489,7 +489,7 @@ Public Class frmEditAirfields
 
     'airfield setup MAIN: names and GPS and ASL
     Private Sub txbAirfieldName_TextChanged(sender As Object, e As EventArgs) Handles txbAirfieldName.TextChanged
-
+        btnAirfieldNameSave.Enabled = True
     End Sub
     ''' <summary>
     ''' Pressing Enter saves straight away. The same applies to every box in this group and, through

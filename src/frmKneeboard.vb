@@ -13,7 +13,7 @@ Public Class frmKneeboard
         Airfield = frmMainMap.ViewKneeboard()
         If Airfield.Count > 0 Then
             Try
-                pbKneeboard.Load(StartSearchIn & Airfield(ViewPos))
+                pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
             Catch
                 MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                 ' An image that fails to load is dropped from the list, so the entry after it
@@ -58,7 +58,7 @@ Public Class frmKneeboard
                 ViewPos -= 1
                 Try
 
-                    pbKneeboard.Load(StartSearchIn & Airfield(ViewPos))
+                    pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
@@ -68,7 +68,7 @@ Public Class frmKneeboard
                 ViewPos = Airfield.Count - 1
                 Try
 
-                    pbKneeboard.Load(StartSearchIn & Airfield(ViewPos))
+                    pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
@@ -87,7 +87,7 @@ Public Class frmKneeboard
             If ViewPos < Airfield.Count - 1 Then
                 ViewPos += 1
                 Try
-                    pbKneeboard.Load(StartSearchIn & Airfield(ViewPos))
+                    pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
@@ -97,7 +97,7 @@ Public Class frmKneeboard
                 ViewPos = 0
                 Try
 
-                    pbKneeboard.Load(StartSearchIn & Airfield(ViewPos))
+                    pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
@@ -109,6 +109,14 @@ Public Class frmKneeboard
         End If
         GC.Collect()
     End Sub
+
+    ''' <summary>
+    ''' The plate's file. Stored plates keep "\" between folders, which Mono would read as part of
+    ''' a file name, so it becomes this system's separator.
+    ''' </summary>
+    Private Function PlateFile(Plate As String) As String
+        Return (StartSearchIn & Plate).Replace("\"c, IO.Path.DirectorySeparatorChar)
+    End Function
 
     Private Sub frmKneeboard_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         GC.Collect()
