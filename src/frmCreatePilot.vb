@@ -26,7 +26,7 @@ Public Class frmCreatePilot
         If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
             btnSaveToDisk.Enabled = False
             Me.SaveBtn.Enabled = False
-            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, DriverJob.Pilot, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
             frmMainMap.PilotsCreated(Pilot)
             Me.CallTxt.Text = ""
             Me.NmTxt.Text = ""
@@ -45,7 +45,7 @@ Public Class frmCreatePilot
         If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
             SaveBtn.Enabled = False
             btnSaveToDisk.Enabled = False
-            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, DriverJob.Pilot, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
             ' Unlike the plan-only save, title and tail number are kept for the next entry.
             Me.CallTxt.Text = ""
             Me.NmTxt.Text = ""

@@ -91,10 +91,20 @@ Public Class frmMapMarkers
         ' again.
         frmMainMap.SafelyRefreshMapPbox(True)
         refreshData()
+        ' The rebuilt lists have no selection, so no Delete button has anything to remove.
+        btnDeleteObject.Enabled = False
+        btnDeleteConcept.Enabled = False
+        btnDeleteWpt.Enabled = False
+        btnDeleteDiverts.Enabled = False
     End Sub
 
     Private Sub btnDeleteDiverts_Click(sender As Object, e As EventArgs) Handles btnDeleteDiverts.Click
         btnDeleteDiverts.Enabled = False
+        ' The leg the divert left from no longer has one, as after Remove Divert From Leg.
+        With WhatToSaveinpackage.ThisAircraftFP.LegsList(DivertList(chbDiverts.SelectedIndex).WhereDidYouComeFrom)
+            .HasDivert = False
+            .OwnsADivertLeg = False
+        End With
         DivertList.RemoveAt(chbDiverts.SelectedIndex)
         refreshthemapAndData()
     End Sub

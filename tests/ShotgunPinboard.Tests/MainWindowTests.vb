@@ -189,10 +189,8 @@ Public Class MainWindowTests
         AddWaypoints(Main, New Point(100, 100), New Point(300, 100))
         RightClickAndChoose(Main, New Point(400, 400), OnUi(Function() Main.SmokeToolStripMenuItem.DropDownItems(2)))
         RightClickAndChoose(Main, New Point(500, 400), Main.AddMapPOIToolStripMenuItem)
-        Run(Sub()
-                Main.MapWaypointTextbox.Text = "Bridge"
-                GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.MapWaypointTextbox, {New KeyPressEventArgs(ChrW(13))})
-            End Sub)
+        Run(Sub() Main.MapWaypointTextbox.Text = "Bridge")
+        Press(Main.MapWaypointTextbox, ChrW(13))
         Assert.Single(CType(Peek(Main, "MapWaypoints"), List(Of MapWaypoint)))
         Run(Sub() Main.ClearMapToolStripMenuItem.PerformClick())
         Assert.Empty(OnUi(Function() Main.GETAIRCRAFTFP().LegsList))

@@ -86,6 +86,11 @@ Public Module Ui
         Return OnUi(Function() ShotgunPinboard.My.MyProject.Forms)
     End Function
 
+    ''' <summary>A key typed into the control.</summary>
+    Public Sub Press(Target As Control, Key As Char)
+        Run(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New KeyPressEventArgs(Key)}))
+    End Sub
+
     ''' <summary>Reads a field that the window keeps to itself (its plan, ruler, map lists).</summary>
     Public Function Peek(Target As Object, Name As String) As Object
         Return OnUi(Function() Target.GetType().GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Target))

@@ -1,0 +1,96 @@
+Public Class PilotAircraftMarkerTests
+    <Fact>
+    Public Sub CreatePilotKeepsTheChosenJobForRosterAndFile()
+        Dim Main = NewMainWindow()
+        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", "goose.spt")
+        IO.File.Delete(File)
+        Run(Sub() Main.CreatePilotToolStripMenuItem.PerformClick())
+        Pump()
+        Dim Create = OnUi(Function() Forms.frmCreatePilot)
+        For Each Entry In {("Maverick", DriverJob.WZO, Nothing), ("Goose", DriverJob.RIO, File)}
+            Run(Sub()
+                    Create.CallTxt.Text = Entry.Item1
+                    Create.NmTxt.Text = Entry.Item1 & " Smith"
+                    Create.cbxPrefferedJob.SelectedItem = Entry.Item2
+                    Create.txbPrefferedTailNum.Text = "101"
+                    If Entry.Item3 Is Nothing Then
+                        Create.SaveBtn.PerformClick()
+                    Else
+                        FilesToChoose.Enqueue(Entry.Item3)
+                        Create.btnSaveToDisk.PerformClick()
+                    End If
+                End Sub)
+        Next
+        Dim Roster = Main.GiveMePilotRoster()
+        Assert.Equal({"Maverick Maverick Smith WZO 101", "Goose Goose Smith RIO 101"}, Roster.Select(Function(p) p.Callsign & " " & p.PilotFormalName & " " & p.DriverTask.ToString & " " & p.TailNumber))
+        Assert.True(IO.File.Exists(File))
+        Run(Sub() Main.ViewRosterToolStripMenuItem.PerformClick())
+        Pump()
+        Run(Sub()
+                Assert.Equal("Goose", Forms.frmPilotRosterView.lbl2.Text)
+                Assert.True(Forms.frmPilotRosterView.lbl2.Visible)
+                Assert.False(Forms.frmPilotRosterView.lbl3.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CreateCustomAndSaveAddsToTheMenuAndWritesIt()
+        Dim Main = NewMainWindow()
+        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", "custom.spa")
+        IO.File.Delete(File)
+        Run(Sub() Main.CreateCustomAndSaveToolStripMenuItem.PerformClick())
+        Pump()
+        FilesToChoose.Enqueue(File)
+        Run(Sub()
+                Dim Create = Forms.frmCreateNewAircraft
+                Create.txbName.Text = "Phantom"
+                Create.txbNato.Text = "F-4E"
+                Create.txbCruise.Text = "480"
+                Create.txbPPM.Text = "90"
+                Create.txbAircraftCallsign.Text = "Ghost"
+                Create.cmbHowManySpots.SelectedIndex = 1
+                Create.btnSaveAircraft.PerformClick()
+            End Sub)
+        Dim Items = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList())
+        Assert.Equal("Phantom F-4E Ghost", Items.Last)
+        Assert.True(IO.File.Exists(File))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteMapMarkersAndDivertsLeavesMapAndPlanInStep()
+        Dim Main = MainWindowWithMap()
+        RightClickAndChoose(Main, New Point(100, 300), OnUi(Function() Main.SmokeToolStripMenuItem.DropDownItems(1)))
+        RightClickAndChoose(Main, New Point(200, 300), Main.AddMapPOIToolStripMenuItem)
+        Run(Sub() Main.MapWaypointTextbox.Text = "Bridge")
+        Press(Main.MapWaypointTextbox, ChrW(13))
+        RightClickAndChoose(Main, New Point(300, 300), Main.AddMapNotesToolStripMenuItem)
+        Run(Sub() Main.txbMapConcept.Text = "SAM ring")
+        Press(Main.txbMapConcept, ChrW(13))
+        Run(Sub() Main.StartFlightPlanBtn.PerformClick())
+        For Each Where In {New Point(100, 100), New Point(300, 100)}
+            RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))
+        Next
+        RightClickAndChoose(Main, New Point(400, 400), Main.AddDivertToLegToolStripMenuItem)
+        Run(Sub() Main.DeletMapMarkersAndDivertsToolStripMenuItem.PerformClick())
+        Pump()
+        Dim Markers = OnUi(Function() Forms.frmMapMarkers)
+        Run(Sub()
+                Markers.chbMapObjects.SelectedIndex = 0
+                Markers.chbMapConcepts.SelectedIndex = 0
+                Markers.btnDeleteObject.PerformClick()
+                Assert.False(Markers.btnDeleteConcept.Enabled)
+                For Each Pick In {(Markers.chbMapConcepts, Markers.btnDeleteConcept), (Markers.chbMapWaypoints, Markers.btnDeleteWpt), (Markers.chbDiverts, Markers.btnDeleteDiverts)}
+                    Pick.Item1.SelectedIndex = 0
+                    Pick.Item2.PerformClick()
+                Next
+            End Sub)
+        Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        Assert.Empty(CType(Peek(Main, "MapObjects"), List(Of MapObject)))
+        Assert.Empty(CType(Peek(Main, "MapConcepts"), List(Of MapConcept)))
+        Assert.Empty(CType(Peek(Main, "MapWaypoints"), List(Of MapWaypoint)))
+        Assert.Empty(Plan.DivertLegsList)
+        Assert.False(Plan.LegsList(0).HasDivert Or Plan.LegsList(0).OwnsADivertLeg)
+        RightClickAndChoose(Main, New Point(450, 400), Main.AddDivertToLegToolStripMenuItem)
+        Assert.Equal(New Point(450, 400), Plan.DivertLegsList.Single().SecondWaypoint)
+    End Sub
+End Class
