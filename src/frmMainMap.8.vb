@@ -500,9 +500,15 @@ Partial Public Class frmMainMap
         End If
     End Sub
     Public Sub FinalizeLoadOfPlanAndOrMap(ByVal AllofitPotter)
-        ListOfAvailablePilots = AllMissionflightplans.PilotRosterAtSave
+        ' Only the full load takes the file's roster; the map-only load keeps the running one.
+        If AllofitPotter Then ListOfAvailablePilots = AllMissionflightplans.PilotRosterAtSave
         If Not IsNothing(AllMissionflightplans.ThisAircraftFP) Then
             ThisAircraftFP = AllMissionflightplans.ThisAircraftFP
+        End If
+        If Not AllofitPotter Then
+            AllMissionflightplans.ListOfAllPlans = New List(Of AircraftFlightplan)
+            AllMissionflightplans.MissionBriefingText = ""
+            ThisAircraftFP = New AircraftFlightplan("NewPlan") ' < - purges the last loaded plan.
         End If
         MapObjects = AllMissionflightplans.ListOfMapObjects
         AirfieldsOnMap = AllMissionflightplans.ListOfAirfields
@@ -518,9 +524,7 @@ Partial Public Class frmMainMap
         MapOriginalHeight = AllMissionflightplans.MapPackageIncluded.TheMapsOriginalY
         isMapLoaded = True
         myGraphics = MapPbox.CreateGraphics
-        If AllMissionflightplans.ListOfAllPlans.Count > 0 Then
-            PopulateCmbMissionPlanDataSelector()
-        End If
+        PopulateCmbMissionPlanDataSelector()
         If Not MapOriginalWidth.Equals(0) Then
             ICANTSEE = New Bitmap(MapOriginalWidth, MapOriginalHeight, Imaging.PixelFormat.Format32bppPArgb)
             Dim Cleaner As Graphics = Drawing.Graphics.FromImage(ICANTSEE)
@@ -529,17 +533,16 @@ Partial Public Class frmMainMap
             GC.Collect()
         End If
         Me.MapLoadedCopyBMP = MapPbox.Image
+        GRL.MapObjectsNeedsRepaint = True
+        ' The map first takes the paint that its new size asks for (Mono paints it late), so it
+        ' does not paint over what is drawn next.
+        Application.DoEvents()
         SafelyRefreshMapPbox(True)
         UpdateGUIData()
         CompleteRequestReadyMode(CurrentDisplayMode.LookingAtGroundFacts, CurrentGroundMode.lookingatmaminstallations)
         AllMissionflightplans.ListOfMapObjects = New List(Of MapObject)
         AllMissionflightplans.ListOfMapConcepts = New List(Of MapConcept)
         AllMissionflightplans.ListOfMapWaypoints = New List(Of MapWaypoint)
-        If Not AllofitPotter Then
-            AllMissionflightplans.ListOfAllPlans = New List(Of AircraftFlightplan)
-            AllMissionflightplans.MissionBriefingText = ""
-            ThisAircraftFP = New AircraftFlightplan("NewPlan") ' < - purges the last loaded plan.
-        End If
 
     End Sub
 End Class

@@ -91,6 +91,18 @@ Public Module Ui
         Run(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New KeyPressEventArgs(Key)}))
     End Sub
 
+    ''' <summary>What the screen shows of the control, drawing on top of it included.</summary>
+    Public Function Screenshot(Target As Control) As Bitmap
+        Return OnUi(Function()
+                        Application.DoEvents()
+                        Dim Shot As New Bitmap(Target.Width, Target.Height)
+                        Using G As Graphics = Graphics.FromImage(Shot)
+                            G.CopyFromScreen(Target.PointToScreen(Point.Empty), Point.Empty, Target.Size)
+                        End Using
+                        Return Shot
+                    End Function)
+    End Function
+
     ''' <summary>Reads a field that the window keeps to itself (its plan, ruler, map lists).</summary>
     Public Function Peek(Target As Object, Name As String) As Object
         Return OnUi(Function() Target.GetType().GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Target))
