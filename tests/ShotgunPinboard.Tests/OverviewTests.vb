@@ -62,8 +62,7 @@ Public Class OverviewTests
     <Fact>
     Public Sub SavedBriefAndPackageLoadBack()
         ThreePlans()
-        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", "brief.spm")
-        IO.File.Delete(File)
+        Dim File = TempFile("brief.spm")
         Brief()
         FilesToChoose.Enqueue(File)
         Run(Sub()

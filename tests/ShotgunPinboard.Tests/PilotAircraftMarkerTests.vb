@@ -2,8 +2,7 @@ Public Class PilotAircraftMarkerTests
     <Fact>
     Public Sub CreatePilotKeepsTheChosenJobForRosterAndFile()
         Dim Main = NewMainWindow()
-        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", "goose.spt")
-        IO.File.Delete(File)
+        Dim File = TempFile("goose.spt")
         Run(Sub() Main.CreatePilotToolStripMenuItem.PerformClick())
         Pump()
         Dim Create = OnUi(Function() Forms.frmCreatePilot)
@@ -36,8 +35,7 @@ Public Class PilotAircraftMarkerTests
     <Fact>
     Public Sub CreateCustomAndSaveAddsToTheMenuAndWritesIt()
         Dim Main = NewMainWindow()
-        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", "custom.spa")
-        IO.File.Delete(File)
+        Dim File = TempFile("custom.spa")
         Run(Sub() Main.CreateCustomAndSaveToolStripMenuItem.PerformClick())
         Pump()
         FilesToChoose.Enqueue(File)

@@ -1,10 +1,4 @@
 Public Class SaveLoadTests
-    Private Shared Function TempFile(Name As String) As String
-        Dim File = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests", Name)
-        IO.File.Delete(File)
-        Return File
-    End Function
-
     ''' <summary>A map with a saved plan, the current plan, a red smoke, an airfield, a POI, a note and a roster pilot.</summary>
     Private Function BuildPackage() As frmMainMap
         Dim Main = MainWindowWithMap(1000, 800)
@@ -42,10 +36,10 @@ Public Class SaveLoadTests
     End Function
 
     Private Function RedPixels(Main As frmMainMap, Around As Point) As Integer
-        Dim Shot = Screenshot(Main.MapPbox)
+        Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 15, Around.Y - 15, 31, 31))
         Dim Count = 0
-        For X = Around.X - 15 To Around.X + 15
-            For Y = Around.Y - 15 To Around.Y + 15
+        For X = 0 To 30
+            For Y = 0 To 30
                 Dim C = Shot.GetPixel(X, Y)
                 If C.R > 200 AndAlso C.G < 60 AndAlso C.B < 60 Then Count += 1
             Next

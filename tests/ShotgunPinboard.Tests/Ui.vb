@@ -91,13 +91,13 @@ Public Module Ui
         Run(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Target, {New KeyPressEventArgs(Key)}))
     End Sub
 
-    ''' <summary>What the screen shows of the control, drawing on top of it included.</summary>
-    Public Function Screenshot(Target As Control) As Bitmap
+    ''' <summary>What the screen shows of an area of the control, drawing on top of it included.</summary>
+    Public Function Screenshot(Target As Control, Area As Rectangle) As Bitmap
         Return OnUi(Function()
                         Application.DoEvents()
-                        Dim Shot As New Bitmap(Target.Width, Target.Height)
+                        Dim Shot As New Bitmap(Area.Width, Area.Height)
                         Using G As Graphics = Graphics.FromImage(Shot)
-                            G.CopyFromScreen(Target.PointToScreen(Point.Empty), Point.Empty, Target.Size)
+                            G.CopyFromScreen(Target.PointToScreen(Area.Location), Point.Empty, Area.Size)
                         End Using
                         Return Shot
                     End Function)
@@ -145,11 +145,18 @@ Public Module Ui
         Mouse(Target, "Down", Where, MouseButtons.Right)
     End Sub
 
-    ''' <summary>A bitmap of the given size, saved as a file, that the tests load as a map.</summary>
-    Public Function MakeImage(Width As Integer, Height As Integer, Optional Name As String = "map.bmp") As String
+    ''' <summary>A file of the given name in the tests' own temporary folder, not there yet.</summary>
+    Public Function TempFile(Name As String) As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "ShotgunPinboardTests")
         Directory.CreateDirectory(Folder)
         Dim File As String = Path.Combine(Folder, Name)
+        IO.File.Delete(File)
+        Return File
+    End Function
+
+    ''' <summary>A bitmap of the given size, saved as a file, that the tests load as a map.</summary>
+    Public Function MakeImage(Width As Integer, Height As Integer, Optional Name As String = "map.bmp") As String
+        Dim File As String = TempFile(Name)
         Using Picture As New Bitmap(Width, Height)
             Using G As Graphics = Graphics.FromImage(Picture)
                 G.Clear(Color.LightSteelBlue)
