@@ -650,9 +650,11 @@ Partial Public Class frmMainMap
     ''' and the ruler last. With ReDrawRequired False only the clear happens.
     ''' </summary>
     Public Sub SafelyRefreshMapPbox(ByVal ReDrawRequired As Boolean)
+        isRefreshingMapPbox = True
         MapPbox.Refresh()   'The mappox refresh is egential this essentially detects a paint event and calls in to rebuild the myGraphics.Graphics by rebuilding "CreatGrahics from MapPbox"
         'When we refresh the Desk the ruler disappears 
         'When we redraw the ruler it will never be drawn again as ThisRulerleg.IsRulerPaintedOnDesk is still True
+        isRefreshingMapPbox = False
         ThisRulerLeg.isRulerPaintedOnMap = False
 
 
@@ -661,27 +663,46 @@ Partial Public Class frmMainMap
         myGraphics = MapPbox.CreateGraphics()
         GC.Collect()
 
-        If ReDrawRequired Then
-            ' Airfields are drawn before their waypoints so the waypoints sit on top.
-            If GRL.AirfieldNeedRepaint Then DrawAirfieldsOnMap(False)
-            If GRL.AirfieldWaypointsNeedRepaint Then DrawAirfieldsOnMap(True)
-            If GRL.MapObjectsNeedsRepaint Then DrawObjectsOnMap()
-            If GRL.MapPOINeedsRepaint Then DrawMapWptOnMap()
-            If GRL.MapConNeedsRepaint Then DrawMapConOnMap()
+        If ReDrawRequired Then DrawMapOverlays()
 
-            If GRL.MutlipleFlightPlansNeedRepaint Then DrawMultipleFlightPlansOnMapasLegs(False)
-            If GRL.MutlipleFlightPlansNeedRepaintWithDetails Then DrawMultipleFlightPlansOnMapasLegs(True)
-            If GRL.LegDivertsNeedRepaint Then DrawEmergencyDiverts()
-            If GRL.MultipleWaypointsNeedRepaint Then DrawMultipleWaypointsOnMap(False)
-            If GRL.MultipleWaypointsNeedRepaintWithDetails Then DrawMultipleWaypointsOnMap(True)  ''Only draw the Temporary Waypoint while a new waypoint has just been added.
+    End Sub
+    ''' <summary>
+    ''' A repaint that SafelyRefreshMapPbox did not ask for (a menu, text box or window closing over
+    ''' the map) shows the bare map image, so the overlays are drawn again into that paint.
+    ''' </summary>
+    Private Sub MapPbox_Paint(sender As Object, e As PaintEventArgs) Handles MapPbox.Paint
+        If isRefreshingMapPbox Then Return
+        Dim MapGraphics As Graphics = myGraphics
+        myGraphics = e.Graphics
+        Try
+            DrawMapOverlays()
+        Finally
+            myGraphics = MapGraphics
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Draws, through myGraphics, every overlay that GRL asks for.
+    ''' </summary>
+    Private Sub DrawMapOverlays()
+        ' Airfields are drawn before their waypoints so the waypoints sit on top.
+        If GRL.AirfieldNeedRepaint Then DrawAirfieldsOnMap(False)
+        If GRL.AirfieldWaypointsNeedRepaint Then DrawAirfieldsOnMap(True)
+        If GRL.MapObjectsNeedsRepaint Then DrawObjectsOnMap()
+        If GRL.MapPOINeedsRepaint Then DrawMapWptOnMap()
+        If GRL.MapConNeedsRepaint Then DrawMapConOnMap()
 
-            If GRL.FlightPlanNeedsRepaint Then DrawFlightPlansOnMapasLegs(False)
-            If GRL.FlightPlanNeedsRepaintWithDetails Then DrawFlightPlansOnMapasLegs(True)
-            If GRL.WaypointsNeedRepaint Then DrawWaypointsOnMap(False)
-            If GRL.WaypointsNeedRepaintWithDetails Then DrawWaypointsOnMap(True)  ''Only draw the Temporary Waypoint while a new waypoint has just been added.
-            If GRL.MissionObjectsAndNeedRepaint Then DrawNotesOnMap()
-            If GRL.RulerNeedsRepaint Then DrawRulerOnMap()
-        End If
+        If GRL.MutlipleFlightPlansNeedRepaint Then DrawMultipleFlightPlansOnMapasLegs(False)
+        If GRL.MutlipleFlightPlansNeedRepaintWithDetails Then DrawMultipleFlightPlansOnMapasLegs(True)
+        If GRL.LegDivertsNeedRepaint Then DrawEmergencyDiverts()
+        If GRL.MultipleWaypointsNeedRepaint Then DrawMultipleWaypointsOnMap(False)
+        If GRL.MultipleWaypointsNeedRepaintWithDetails Then DrawMultipleWaypointsOnMap(True)  ''Only draw the Temporary Waypoint while a new waypoint has just been added.
+
+        If GRL.FlightPlanNeedsRepaint Then DrawFlightPlansOnMapasLegs(False)
+        If GRL.FlightPlanNeedsRepaintWithDetails Then DrawFlightPlansOnMapasLegs(True)
+        If GRL.WaypointsNeedRepaint Then DrawWaypointsOnMap(False)
+        If GRL.WaypointsNeedRepaintWithDetails Then DrawWaypointsOnMap(True)  ''Only draw the Temporary Waypoint while a new waypoint has just been added.
+        If GRL.MissionObjectsAndNeedRepaint Then DrawNotesOnMap()
+        If GRL.RulerNeedsRepaint Then DrawRulerOnMap()
 
     End Sub
     ''' <summary>

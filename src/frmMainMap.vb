@@ -13,6 +13,8 @@ Partial Public Class frmMainMap
     ''' these stay hidden from other forms.
     ''' </summary>
     Dim myGraphics As Graphics
+    ''' <summary>True while SafelyRefreshMapPbox repaints the map; it then draws the overlays itself.</summary>
+    Dim isRefreshingMapPbox As Boolean
     Dim myPen As Pen
     'Default map item drawing properties 
     Dim DefaultOutlinePen As Pen

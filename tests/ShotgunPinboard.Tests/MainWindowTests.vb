@@ -197,4 +197,20 @@ Public Class MainWindowTests
         Assert.Empty(CType(Peek(Main, "MapObjects"), List(Of MapObject)))
         Assert.Empty(CType(Peek(Main, "MapWaypoints"), List(Of MapWaypoint)))
     End Sub
+
+    <Fact>
+    Public Sub ContactAndNoteStayOnTheMapWhenItIsRepaintedFromOutside()
+        Dim Main = MainWindowWithMap()
+        RightClickAndChoose(Main, New Point(150, 300), OnUi(Function() Main.SmokeToolStripMenuItem.DropDownItems(2)))
+        RightClickAndChoose(Main, New Point(300, 300), Main.AddMapNotesToolStripMenuItem)
+        Run(Sub() Main.txbMapConcept.Text = "SAM ring")
+        Press(Main.txbMapConcept, ChrW(13))
+        ' The pointer leaves the note (its tooltip keeps Mono busy), then a window closing over
+        ' the map makes it repaint the area it covered.
+        Mouse(Main.MapPbox, "Move", New Point(700, 700), MouseButtons.None)
+        Run(Sub() Main.MapPbox.Invalidate())
+        Pump()
+        Assert.True(RedPixels(Main, New Point(150, 300)) > 10, "smoke")
+        Assert.True(RedPixels(Main, New Point(310, 305)) > 10, "note")
+    End Sub
 End Class

@@ -35,18 +35,6 @@ Public Class SaveLoadTests
         Return File
     End Function
 
-    Private Function RedPixels(Main As frmMainMap, Around As Point) As Integer
-        Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 15, Around.Y - 15, 31, 31))
-        Dim Count = 0
-        For X = 0 To 30
-            For Y = 0 To 30
-                Dim C = Shot.GetPixel(X, Y)
-                If C.R > 200 AndAlso C.G < 60 AndAlso C.B < 60 Then Count += 1
-            Next
-        Next
-        Return Count
-    End Function
-
     <Fact>
     Public Sub FullPackageComesBackDrawnInReadyMode()
         Dim Before = BuildPackage()

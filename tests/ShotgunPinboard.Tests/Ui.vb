@@ -103,6 +103,19 @@ Public Module Ui
                     End Function)
     End Function
 
+    ''' <summary>How many red pixels the screen shows on the map within 15 pixels of Around.</summary>
+    Public Function RedPixels(Main As frmMainMap, Around As Point) As Integer
+        Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 15, Around.Y - 15, 31, 31))
+        Dim Count = 0
+        For X = 0 To 30
+            For Y = 0 To 30
+                Dim C = Shot.GetPixel(X, Y)
+                If C.R > 200 AndAlso C.G < 60 AndAlso C.B < 60 Then Count += 1
+            Next
+        Next
+        Return Count
+    End Function
+
     ''' <summary>Reads a field that the window keeps to itself (its plan, ruler, map lists).</summary>
     Public Function Peek(Target As Object, Name As String) As Object
         Return OnUi(Function() Target.GetType().GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Target))
