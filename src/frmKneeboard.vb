@@ -27,7 +27,8 @@ Public Class frmKneeboard
 
 
         End If
-
+        ' Font scaling moves the controls after SizeChanged first placed them, so they are placed again.
+        frmKneeboard_SizeChanged(Me, EventArgs.Empty)
     End Sub
 
     Private Sub frmKneeboard_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged

@@ -189,9 +189,9 @@ Partial Public Class frmMainMap
 
                 mypoint = AllMissionflightplans.ListOfAllPlans(A).WaypointsList(B).MyPoint
                 mypoint.Y = mypoint.Y + 5
-                ' Only the plan whose index equals SavedDataSelectedToDisplay gets text. Every
-                ' plan still gets its diamond.
-                If A.Equals(SavedDataSelectedToDisplay) = True Then
+                ' Only the plan whose index equals SavedDataSelectedToDisplay gets text, and only
+                ' in the Saved Data view. Every plan still gets its diamond.
+                If WithDetails AndAlso A.Equals(SavedDataSelectedToDisplay) = True Then
                     myGraphics.DrawString(AllMissionflightplans.ListOfAllPlans(A).WaypointsList(B).WaypointDetailsOnMap, DefaultMapObjectFont, DefaultFlightplanBrush, mypoint)
                     ''''Display Task
                     If AllMissionflightplans.ListOfAllPlans(A).WaypointsList(B).HasExtraTaskTime = True Then
@@ -253,8 +253,8 @@ Partial Public Class frmMainMap
                     myGraphics.DrawLine(SavedPlanPen, AllMissionflightplans.ListOfAllPlans(C).LegsList(D).FirstWaypoint, AllMissionflightplans.ListOfAllPlans(C).LegsList(D).SecondWaypoint)
 
                     ' Every saved plan is drawn with SavedPlanPen. Only the selected plan gets the
-                    ' label stack.
-                    If C.Equals(SavedDataSelectedToDisplay) = True Then
+                    ' label stack, and only in the Saved Data view.
+                    If WithDetails AndAlso C.Equals(SavedDataSelectedToDisplay) = True Then
                         mypoint = AllMissionflightplans.ListOfAllPlans(C).LegsList(D).SecondWaypoint
                         mypoint.Y = mypoint.Y - 20
                         myGraphics.DrawString(AllMissionflightplans.ListOfAllPlans(C).FlightsRadioContact, DefaultMapObjectFont, DefaultFlightplanBrush, mypoint)

@@ -471,6 +471,10 @@ Partial Public Class frmMainMap
         percentdiffY = (MapPbox.Height - OriginalLenthY) / OriginalLenthY
         MapSavedWidth = MapPbox.Width
         MapSavedHeight = MapPbox.Height
+        ' The ruler's pixel length uses only the X factor, which relies on both factors being
+        ' about equal as the aspect-kept growth gives. It is rescaled before the legs below are
+        ' measured again, so they keep their distances.
+        CurrentRuler.PixelLength = CType(CurrentRuler.PixelLength + (CurrentRuler.PixelLength * percentdiffX), Integer)
         If ThisAircraftFP.WaypointsList.Count > 0 Then
             For I = 0 To ThisAircraftFP.WaypointsList.Count - 1
                 ' New Point is given Doubles here, which are converted to Integer by rounding to
@@ -516,9 +520,6 @@ Partial Public Class frmMainMap
         RightMouseUp.Y = CType(RightMouseUp.Y + (RightMouseUp.Y * percentdiffY), Integer)
         MousePosCord.X = CType(MousePosCord.X + (MousePosCord.X * percentdiffX), Integer)
         MousePosCord.Y = CType(MousePosCord.Y + (MousePosCord.Y * percentdiffY), Integer)
-        ' The ruler's pixel length uses only the X factor, which relies on both factors being
-        ' about equal as the aspect-kept growth gives.
-        CurrentRuler.PixelLength = CType(CurrentRuler.PixelLength + (CurrentRuler.PixelLength * percentdiffX), Integer)
         If MapObjects.Count > 0 Then
             For I = 0 To MapObjects.Count - 1
                 MapObjects.Item(I).ThisMapItemLocation = New Point(MapObjects.Item(I).ThisMapItemLocation.X + (MapObjects.Item(I).ThisMapItemLocation.X * percentdiffX), MapObjects.Item(I).ThisMapItemLocation.Y + (MapObjects.Item(I).ThisMapItemLocation.Y * percentdiffY))

@@ -35,6 +35,10 @@ Partial Public Class frmMainMap
         ' (400,200).
         Dim ReducedByX As Double = (Origx - MapPbox.Width) / Origx
         Dim ReducedByY As Double = (Origy - MapPbox.Height) / Origy
+        ' The calibrated ruler length in pixels shrinks by the same fraction, keeping it in step
+        ' with the resized map. It is rescaled before the legs below are measured again, so they
+        ' keep their distances.
+        CurrentRuler.PixelLength = CInt(CurrentRuler.PixelLength - CurrentRuler.PixelLength * ReducedByX)
 
 
 
@@ -95,10 +99,6 @@ Partial Public Class frmMainMap
         RightMouseUp.Y = CInt(RightMouseUp.Y - RightMouseUp.Y * ReducedByY)
         MousePosCord.X = CInt(MousePosCord.X - MousePosCord.X * ReducedByX)
         MousePosCord.Y = CInt(MousePosCord.Y - MousePosCord.Y * ReducedByY)
-
-        ' The calibrated ruler length in pixels shrinks by the same fraction, keeping it in step
-        ' with the resized map.
-        CurrentRuler.PixelLength = CInt(CurrentRuler.PixelLength - CurrentRuler.PixelLength * ReducedByX)
 
         If Not MapObjects.Count = 0 Then
             For OCtr As Integer = 0 To MapObjects.Count - 1
@@ -389,6 +389,7 @@ Partial Public Class frmMainMap
         ' A repaint is requested even when nothing matched and nothing was added.
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
     Private Sub FAAToolStripMenuItem_DropDownItems_click(sender As Object, e As EventArgs) Handles FAAToolStripMenuItem.DropDownItemClicked
         Dim Mychoice As ToolStripItemClickedEventArgs = DirectCast(e, ToolStripItemClickedEventArgs)
@@ -416,6 +417,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
     Private Sub EAAToolStripMenuItem_DropDownItems_click(sender As Object, e As EventArgs) Handles EAAToolStripMenuItem.DropDownItemClicked
         Dim Mychoice As ToolStripItemClickedEventArgs = DirectCast(e, ToolStripItemClickedEventArgs)
@@ -442,6 +444,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub FForcesToolStripMenuItem_DropDownItems_click(sender As Object, e As EventArgs) Handles FForcesToolStripMenuItem.DropDownItemClicked
@@ -466,6 +469,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
 
     End Sub
     Private Sub EForcesToolStripMenuItem_DropDownItems_click(sender As Object, e As EventArgs) Handles EForcesToolStripMenuItem.DropDownItemClicked
@@ -491,6 +495,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub SmokeToolStripMenuItem_DropDownItems_click(sender As Object, e As EventArgs) Handles SmokeToolStripMenuItem.DropDownItemClicked
@@ -520,6 +525,7 @@ Partial Public Class frmMainMap
 
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub CreatePilotToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreatePilotToolStripMenuItem.Click

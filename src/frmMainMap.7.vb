@@ -556,6 +556,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub EnemyAirCreateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnemyAirCreateToolStripMenuItem.Click
@@ -571,6 +572,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub ViewPlanOverviewData()

@@ -320,6 +320,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
     Private Sub EnemyTankerToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyTankerToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
@@ -335,6 +336,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub FriendlyRadarToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles FriendlyRadarToolStripMenuItem.DropDownItemClicked
@@ -351,6 +353,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub EnemyRadarToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyRadarToolStripMenuItem.DropDownItemClicked
@@ -367,6 +370,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub FriendlyHeliToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles FriendlyHeliToolStripMenuItem.DropDownItemClicked
@@ -383,6 +387,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
 
     Private Sub EnemyHeliToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyHeliToolStripMenuItem.DropDownItemClicked
@@ -399,6 +404,7 @@ Partial Public Class frmMainMap
         End While
         GRL.MapObjectsNeedsRepaint = True
         SafelyRefreshMapPbox(True)
+        UpdateGUIData()
     End Sub
     Private Sub CmbMissionPlanDataSelector_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbMissionPlanDataSelector.SelectedIndexChanged
         Me.SavedDataSelectedToDisplay = CmbMissionPlanDataSelector.SelectedIndex

@@ -153,6 +153,12 @@ Public Class AirfieldEditorTests
         Run(Sub() Main.ViewPlatesToolStripMenuItem.PerformClick())
         Pump()
         Dim Board = OnUi(Function() Forms.frmKneeboard)
+        For Each Growth In {0, 150}
+            Run(Sub()
+                    Board.Width += Growth
+                    Assert.True(Board.ClientRectangle.Contains(Board.btnNext.Bounds), Board.btnNext.Bounds.ToString & " outside " & Board.ClientSize.ToString)
+                End Sub)
+        Next
         Dim Shown = Function() OnUi(Function() Board.lblNumOfNum.Text)
         Assert.Equal("1 of 2", Shown())
         Assert.NotNull(OnUi(Function() Board.pbKneeboard.Image))

@@ -213,4 +213,38 @@ Public Class MainWindowTests
         Assert.True(RedPixels(Main, New Point(150, 300)) > 10, "smoke")
         Assert.True(RedPixels(Main, New Point(310, 305)) > 10, "note")
     End Sub
+
+    <Fact>
+    Public Sub ZoomKeepsThePlansLegDistancesInTheWptView()
+        Dim Main = MainWindowWithMap()
+        Run(Sub() Main.StartFlightPlanBtn.PerformClick())
+        AddWaypoints(Main, New Point(100, 100), New Point(100, 446), New Point(400, 446))
+        Assert.True(OnUi(Function() Main.RbViewWpt.Checked))
+        Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        For Each Zoom In {Main.ZoominBtn, Main.ZoomOutBtn}
+            Run(Sub() Zoom.PerformClick())
+            Assert.InRange(Plan.LegsList(0).Distance, 29.7, 30.1)
+            Assert.InRange(Plan.LegsList(1).Distance, 25.8, 26.2)
+            Assert.Equal("Nm Total: 55.9", OnUi(Function() Main.NmTotalLbl.Text))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SavedViewsDrawLabelsOnlyWithData()
+        Dim Main = MainWindowWithMap()
+        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.StartFlightPlanBtn.PerformClick())
+        AddWaypoints(Main, New Point(100, 300), New Point(300, 300))
+        Run(Sub() Main.FinalizeBtn.PerformClick())
+        ' Right of the saved plan's last waypoint, where only its labels are drawn.
+        Dim LabelsDrawn = Function(View As RadioButton)
+                              Run(Sub() View.Checked = True)
+                              Dim Shot = Screenshot(Main.MapPbox, New Rectangle(310, 230, 80, 90))
+                              Return Enumerable.Range(0, 80 * 90).Count(Function(I) Shot.GetPixel(I Mod 80, I \ 80).R < 100)
+                          End Function
+        For Each Views In {({Main.LegAllRbtn, Main.LegAllDataRbtn}), ({Main.WptAllRbtn, Main.WptAllDataRbtn})}
+            Assert.Equal(0, LabelsDrawn(Views(0)))
+            Assert.True(LabelsDrawn(Views(1)) > 10, Views(1).Name)
+        Next
+    End Sub
 End Class

@@ -91,4 +91,12 @@ Public Class PilotAircraftMarkerTests
         RightClickAndChoose(Main, New Point(450, 400), Main.AddDivertToLegToolStripMenuItem)
         Assert.Equal(New Point(450, 400), Plan.DivertLegsList.Single().SecondWaypoint)
     End Sub
+
+    <Fact>
+    Public Sub AContactAloneEnablesDeleteMapMarkersAndDiverts()
+        Dim Main = MainWindowWithMap()
+        Assert.False(OnUi(Function() Main.DeletMapMarkersAndDivertsToolStripMenuItem.Enabled))
+        RightClickAndChoose(Main, New Point(100, 300), OnUi(Function() Main.FForcesToolStripMenuItem.DropDownItems(0)))
+        Assert.True(OnUi(Function() Main.DeletMapMarkersAndDivertsToolStripMenuItem.Enabled))
+    End Sub
 End Class
