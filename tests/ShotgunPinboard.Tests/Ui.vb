@@ -9,27 +9,48 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     Private Host As Form
+    ''' <summary>Set once the window has not answered: later calls fail at once rather than wait again.</summary>
+    Private Stuck As Boolean
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly FilesToChoose As New Queue(Of String)
     Private ReadOnly Failures As New List(Of Exception)
 
     Private Sub Start()
+        ' Mono's file dialogs throw on a recently-used list that a stopped run left half written;
+        ' test.runsettings makes the tests' own folder their HOME, and each run starts without one.
+        TempFile(".recently-used")
+        ' Once, under load, the UI thread was seen gone before it was ready; it is started once more.
+        Dim Failure As Exception = StartUiThread()
+        If Failure IsNot Nothing Then Failure = StartUiThread()
+        If Failure IsNot Nothing Then Throw New Exception("The UI thread did not start: " & Failure.Message, Failure)
+    End Sub
+
+    ''' <summary>Starts the UI thread and returns what kept it from being ready, if anything did.</summary>
+    Private Function StartUiThread() As Exception
         Dim Ready As New ManualResetEvent(False)
+        Dim StartFailure As Exception = Nothing
         Dim UiThread As New Thread(Sub()
-                                   AddHandler Application.ThreadException, Sub(s, e) Failures.Add(e.Exception)
-                                   Host = New Form()
-                                   Dim Handle = Host.Handle
-                                   Dim Watch As New System.Windows.Forms.Timer With {.Interval = 50}
-                                   AddHandler Watch.Tick, AddressOf AnswerDialogs
-                                   Watch.Start()
+                                   Try
+                                       AddHandler Application.ThreadException, Sub(s, e) Failures.Add(e.Exception)
+                                       Host = New Form()
+                                       Dim Handle = Host.Handle
+                                       Dim Watch As New System.Windows.Forms.Timer With {.Interval = 50}
+                                       AddHandler Watch.Tick, AddressOf AnswerDialogs
+                                       Watch.Start()
+                                   Catch ex As Exception
+                                       StartFailure = ex
+                                   End Try
                                    Ready.Set()
-                                   Application.Run()
+                                   If StartFailure Is Nothing Then Application.Run()
                                End Sub)
         UiThread.SetApartmentState(ApartmentState.STA)
         UiThread.IsBackground = True
         UiThread.Start()
-        Ready.WaitOne()
-    End Sub
+        ' The test host keeps quiet about what its own threads throw, so a failed start is told here.
+        If Not Ready.WaitOne(20000) Then StartFailure = New TimeoutException("no answer")
+        If StartFailure IsNot Nothing Then Host = Nothing
+        Return StartFailure
+    End Function
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         Const Hidden = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
@@ -56,6 +77,7 @@ Public Module Ui
         SyncLock Messages
             If Host Is Nothing Then Start()
         End SyncLock
+        If Stuck Then Throw New TimeoutException("The program's window stopped answering in an earlier test")
         If Not Host.InvokeRequired Then
             Action()
             Return
@@ -69,7 +91,10 @@ Public Module Ui
                                                           End Try
                                                       End Sub))
         ' A window left waiting for an answer fails the test rather than holding the run.
-        If Not Done.AsyncWaitHandle.WaitOne(20000) Then Throw New TimeoutException("The program's window did not answer in time")
+        If Not Done.AsyncWaitHandle.WaitOne(20000) Then
+            Stuck = True
+            Throw New TimeoutException("The program's window did not answer in time")
+        End If
         If Failure Is Nothing AndAlso Failures.Count > 0 Then Failure = Failures(0) : Failures.Clear()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
