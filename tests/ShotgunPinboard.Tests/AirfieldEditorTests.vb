@@ -151,6 +151,8 @@ Public Class AirfieldEditorTests
         Run(Sub() Main.CreateToolStripMenuItem.PerformClick())
         Mouse(Main.MapPbox, "Move", New Point(402, 301), MouseButtons.None)
         Run(Sub() Main.ViewPlatesToolStripMenuItem.PerformClick())
+        ' The pointer leaves the airfield (its tooltip can keep Mono busy) before the board is drawn.
+        Mouse(Main.MapPbox, "Move", New Point(700, 700), MouseButtons.None)
         Pump()
         Dim Board = OnUi(Function() Forms.frmKneeboard)
         For Each Growth In {0, 150}
