@@ -845,6 +845,7 @@ Public Class ClsRequiredClasses
                 ElseIf Wp1Alt.Equals(Wp2Alt) Then
                     Atitude = "Level"
                     AltDiffFt = 0
+                    Rate = 0
                 Else
                     Atitude = "Descent"
                     AltDiffFt = Wp1Alt - Wp2Alt
@@ -879,8 +880,9 @@ Public Class ClsRequiredClasses
                 If Not DistanceInNM.Equals(0) And Not LegSpeed.Equals(0) And Not AltDiffFt.Equals(0) And Not LegFlightTime.Equals(0) Then
                     ' Runs only when distance, speed, altitude difference and flight time are all
                     ' non-zero, so it never divides by zero. AltDiffFt is set only by
-                    ' CalculateRates, so until that has run this rate is left as it was.
-                    RateFPM = AltDiffFt / LegFlightTime / 60
+                    ' CalculateRates, so until that has run this rate is left as it was. Flight
+                    ' time is in minutes, as in CalculateRates.
+                    RateFPM = AltDiffFt / LegFlightTime
                     FlagADVSetup = True
                 End If
             End If
@@ -1268,12 +1270,12 @@ Public Class ClsRequiredClasses
         Dim p1 As Point
         Dim p2 As Point
         ''' <summary>
-        ''' Sets both end flags but not IsComplete. ValidLeg reads only IsComplete, which just the
-        ''' two point setters raise, so a leg built here reads as not valid until a point is set.
+        ''' Sets both ends, so a leg built here is complete and reads as valid.
         ''' </summary>
         Public Sub New(p1in As Point, p2in As Point)
             p1 = p1in
             p2 = p2in
+            IsComplete = True
             HasStart = True
             HasEnd = True
         End Sub
@@ -2504,9 +2506,9 @@ Public Class ClsRequiredClasses
                 Dim CrewCallSign As String
                 Dim Channel As String
                 Dim IsOrNotSingleSeat As Boolean = False
-                ' With no radio channel assigned, the text is "No Radio Frequency" and nothing
-                ' else is read.
-                If Not IsNothing(RadioFreq) Then
+                ' With no radio channel or no aircraft assigned, the text is "No Radio Frequency"
+                ' and nothing else is read.
+                If Not IsNothing(RadioFreq) AndAlso Not IsNothing(Air) Then
 
                     Channel = RadioFreq.Channel & " " & RadioFreq.Frequency
                     CrewCallSign = "Flight Lead " & Me.Air.Pilot.Callsign & " And " & Me.Air.CoPilot.Callsign
@@ -2662,12 +2664,12 @@ Public Class ClsRequiredClasses
                 ' Aircraft assignment replaces Air, but the formation list and the clone base
                 ' still come from the first aircraft.
                 If Counter.Equals(0) Then
-                    ' AirCopy and Air are the same object, not a copy. Clearing the callsign on
-                    ' the next line also clears it on the assigned aircraft, and list entry 0 is
-                    ' that same object too.
-                    AirCopy = value
+                    ' AirCopy is a copy with no callsign, the base for the CLONE machine. List
+                    ' entry 0 is the assigned aircraft itself, the flight lead, and keeps its
+                    ' callsign.
+                    AirCopy = value.CreateClone()
                     AirCopy.AirCraftCallsign = ""
-                    AircraftList.Add(AircraftCopy)   'need to set a base copy of the original for the CLONE machine
+                    AircraftList.Add(value)
                     AircraftList(0).PositionInFormation = 1
                 End If
                 HasAircraftAssigned = True
@@ -4154,6 +4156,28 @@ Public Class MissionFlightPlan
             End Set
         End Property
 
+    End Class
+
+    ''' <summary>
+    ''' Given to the binary formatter before it reads a saved file: it makes only this program's own
+    ''' saved classes and the framework types they hold (lists, numbers, text, points, colours and
+    ''' the map image), and refuses any other type a file names before it is built.
+    ''' </summary>
+    Public Class SavedFileBinder
+        Inherits Runtime.Serialization.SerializationBinder
+        Private Shared ReadOnly FrameworkTypes As Type() = {GetType(String), GetType(Decimal), GetType(Date), GetType(List(Of )), GetType(Point), GetType(Size), GetType(Rectangle), GetType(Color), GetType(Bitmap)}
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Dim Found As Type = Type.GetType(typeName & ", " & assemblyName)
+            If Not IsNothing(Found) AndAlso Allowed(Found) Then Return Found
+            Throw New Runtime.Serialization.SerializationException("The file holds " & typeName & ", which this program does not save.")
+        End Function
+
+        Private Shared Function Allowed(Kind As Type) As Boolean
+            If Kind.IsArray Then Return Allowed(Kind.GetElementType())
+            If Kind.IsConstructedGenericType Then Return Allowed(Kind.GetGenericTypeDefinition()) AndAlso Kind.GetGenericArguments().All(AddressOf Allowed)
+            Return Kind.Assembly Is GetType(SavedFileBinder).Assembly OrElse Kind.IsPrimitive OrElse FrameworkTypes.Contains(Kind)
+        End Function
     End Class
 
 End Class

@@ -32,7 +32,7 @@ Public Class frmAddEditPlates
                 ' line already excludes it.
                 Airfield.AirfieldPlates.RemoveAt(ViewPos)
             End Try
-            lblOneOf.Text = (ViewPos + 1) & " of " & Airfield.AirfieldPlates.Count
+            lblOneOf.Text = Math.Min(ViewPos + 1, Airfield.AirfieldPlates.Count) & " of " & Airfield.AirfieldPlates.Count
         Else
             lblOneOf.Text = "0 of 0"
         End If
@@ -86,9 +86,11 @@ Public Class frmAddEditPlates
                 Catch ex As Exception
                     MsgBox("Could not find image " & Airfield.AirfieldPlates.Item(ViewPos))
                     Airfield.AirfieldPlates.RemoveAt(ViewPos)
+                    ' The last plate was the one dropped, so the position moves onto the new last.
+                    ViewPos = Math.Max(Airfield.AirfieldPlates.Count - 1, 0)
                 End Try
             End If
-            lblOneOf.Text = (ViewPos + 1) & " of " & Airfield.AirfieldPlates.Count
+            lblOneOf.Text = Math.Min(ViewPos + 1, Airfield.AirfieldPlates.Count) & " of " & Airfield.AirfieldPlates.Count
         End If
         GC.Collect()
     End Sub

@@ -324,8 +324,11 @@ Public Class frmAdvancedFlightPlanEdit
             ' Setting SelectedIndex raises EditLegCbx_SelectedIndexChanged, which fills the leg
             ' boxes and so fires their TextChanged handlers that enable the save buttons. The two
             ' lines after this one must stay after it, or both buttons come up enabled with
-            ' nothing edited. With no legs, index 0 is out of range, the setter throws, and the
+            ' nothing edited. A retained leg or waypoint deleted on the map since gives way to the
+            ' last one left. With no legs nothing is selected, reading the leg throws, and the
             ' catch below closes the form.
+            RetainLegSelected = Math.Min(RetainLegSelected, EditLegCbx.Items.Count - 1)
+            RetainWptSelected = Math.Min(RetainWptSelected, EditWptCbx.Items.Count - 1)
             EditLegCbx.SelectedIndex = RetainLegSelected
             EditWptCbx.SelectedIndex = RetainWptSelected
             btnSaveLegEdit.Enabled = False
@@ -336,7 +339,7 @@ Public Class frmAdvancedFlightPlanEdit
         Catch Ex As Exception
             ' Both message branches need an empty leg list and no selection. Any other exception
             ' in the block above just closes the form.
-            If EditLegCbx.SelectedIndex = -1 And ThisAircraftFP.LegsList.Count = 0 And ErrorTally > 2 Then
+            If EditLegCbx.SelectedIndex = -1 And ThisAircraftFP.LegsList.Count = 0 And ErrorTally > 2 And TotalErrorTally = 0 Then
                 MsgBox(FoundKnownErrorMessages.WhatareYouMessage & vbNewLine & "Yep, thats Me. I bet you are wondering how I got into this mess" & vbNewLine &
                 "Well it all started when noticed an error message on my screen" & vbNewLine & "I thought I would keep causing the same problem to see what would happen." &
                 vbNewLine & "Or... I just happened to skip go and land directly on easter")
@@ -366,18 +369,24 @@ Public Class frmAdvancedFlightPlanEdit
         If what.Equals(1) = True Then
             ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).MySavedName = txbLegName.Text
             ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).Details = txbLegDetails.Text
-            ' CInt throws on empty or non-numeric text, after the name and details are already
-            ' written to the leg. It rounds half to even, so "250.5" saves 250 and "251.5" saves
-            ' 252.
-            ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).PlannedSpeed = CInt(txbLegPlanSpeed.Text)
+            ' Empty or non-numeric speed, extra time and burn are ignored and the old values stay,
+            ' as for the waypoint altitude. CInt rounds half to even, so "250.5" saves 250 and
+            ' "251.5" saves 252.
+            If IsNumeric(txbLegPlanSpeed.Text) Then
+                ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).PlannedSpeed = CInt(txbLegPlanSpeed.Text)
+            End If
             lblEstTOA.Text = ("Est Arrival Time (Min from last Wpt): " & ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).TimeFlyingLeg)
             ' MyTask is stored as the combo position, but EditLegCbx_SelectedIndexChanged restores
             ' it with SelectedItem, which matches by enum value. The two agree only while each
             ' TaskType sits at the position equal to its value, so keep the Items.Add order in
             ' RedoFormContent aligned.
             ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).MyTask = CmbLegTask.SelectedIndex
-            ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).ExtraTaskTimeMin = TxbLegExtraTime.Text
-            ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).PPMFuelUsage = CInt(txbPPM.Text)
+            If IsNumeric(TxbLegExtraTime.Text) Then
+                ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).ExtraTaskTimeMin = TxbLegExtraTime.Text
+            End If
+            If IsNumeric(txbPPM.Text) Then
+                ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).PPMFuelUsage = CInt(txbPPM.Text)
+            End If
 
         ElseIf what.Equals(2) = True Then
             ThisAircraftFP.WaypointsList(EditWptCbx.SelectedIndex).Name = txbWptName.Text
@@ -391,7 +400,9 @@ Public Class frmAdvancedFlightPlanEdit
                 ThisAircraftFP.WaypointsList(EditWptCbx.SelectedIndex).Altitude = CInt(txbAlt.Text)
             End If
             ThisAircraftFP.WaypointsList(EditWptCbx.SelectedIndex).MyTask = CmbWptTask.SelectedIndex
-            ThisAircraftFP.WaypointsList(EditWptCbx.SelectedIndex).ExtraTaskTimeMin = TxbWptExtraTime.Text
+            If IsNumeric(TxbWptExtraTime.Text) Then
+                ThisAircraftFP.WaypointsList(EditWptCbx.SelectedIndex).ExtraTaskTimeMin = TxbWptExtraTime.Text
+            End If
         End If
 
         frmMainMap.SENDIT(ThisAircraftFP, False)
@@ -465,9 +476,9 @@ Public Class frmAdvancedFlightPlanEdit
         lblNoFlightNameWarning.Visible = False
         ThisAircraftFP.MyTask = cmbFlightTask.SelectedIndex
         ThisAircraftFP.PlanName = txbFlightName.Text
-        ' CDbl throws on empty text; txbZuluTime_KeyPress blocks only letters. A value like "12.5"
-        ' passes the check and CInt stores 12.
-        If CDbl(txbZuluTime.Text) <> 0 Then
+        ' Empty or non-numeric text stores 0; txbZuluTime_KeyPress blocks only letters. A value
+        ' like "12.5" passes the check and CInt stores 12.
+        If IsNumeric(txbZuluTime.Text) AndAlso CDbl(txbZuluTime.Text) <> 0 Then
             ThisAircraftFP.ZuluTime = CInt(txbZuluTime.Text)
         Else : ThisAircraftFP.ZuluTime = 0
         End If

@@ -52,7 +52,11 @@ Public Class frmCreateNewAircraft
         End If
 
         ' A blank field becomes 0. Otherwise the text is implicitly converted to Integer, so 12.7
-        ' becomes 13 and text that can't be parsed throws.
+        ' becomes 13; text that is not a number is reported first and nothing is saved.
+        If Not {txbCruise, txbMaxSpeed, txbCeiling, txbMaxTOWeight, txbMaxFuelCap, txbPPM}.All(Function(Box) Box.Text = "" OrElse IsNumeric(Box.Text)) Then
+            MsgBox("Speeds, ceiling, weight, fuel and PPM take numbers only")
+            Exit Sub
+        End If
         If txbCruise.Text = "" Then
             intCruiseV = 0
         Else : intCruiseV = txbCruise.Text

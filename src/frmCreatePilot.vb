@@ -22,8 +22,9 @@ Public Class frmCreatePilot
 
     Private Sub SaveBtn_Click(sender As Object, e As EventArgs) Handles SaveBtn.Click
 
-        ' If any field is empty the click does nothing and shows no message.
-        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
+        ' If any field is empty, or the tail number is not a whole number, the click does nothing
+        ' and shows no message.
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPrefferedTailNum.Text, Nothing) Then
             btnSaveToDisk.Enabled = False
             Me.SaveBtn.Enabled = False
             Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
@@ -42,7 +43,7 @@ Public Class frmCreatePilot
     End Sub
 
     Private Sub btnSaveToDisk_Click(sender As Object, e As EventArgs) Handles btnSaveToDisk.Click
-        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Me.txbPrefferedTailNum.Text <> "" Then
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPrefferedTailNum.Text, Nothing) Then
             SaveBtn.Enabled = False
             btnSaveToDisk.Enabled = False
             Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))

@@ -198,18 +198,20 @@ Public Class frmEditAirfields
         rePopulateCore()
         cmbAirfieldList.SelectedIndex = RetainAirfieldSelectedIndex
         rePopulateDependants()
+        ' rePopulateDependants blanks the preview, so the airfield is drawn again after it.
+        DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
         Try
 
             ' These restores run in order inside the Try. An index past the end of its new list
-            ' throws, and every restore after it is skipped, including disabling the button. And
-            ' does not short-circuit, so with no airfield selected Item(-1) throws here too.
-            If RetainRunwaySelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways.Count > 0 Then
+            ' (kept from another airfield) is not restored. And does not short-circuit, so with no
+            ' airfield selected Item(-1) throws here and the rest is skipped.
+            If RetainRunwaySelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways.Count > RetainRunwaySelectedIndex Then
                 cmbRwyList.SelectedIndex = RetainRunwaySelectedIndex
             End If
-            If RetainRadioSelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios.Count > 0 Then
+            If RetainRadioSelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios.Count > RetainRadioSelectedIndex Then
                 cmbRadioFreqList.SelectedIndex = RetainRadioSelectedIndex
             End If
-            If RetainAirWaypointsSelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Count > 0 Then
+            If RetainAirWaypointsSelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Count > RetainAirWaypointsSelectedIndex Then
                 cmbAFWaypointList.SelectedIndex = RetainAirWaypointsSelectedIndex
             End If
             If RetainFlightRulesSelectedIndex > -1 And AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Count > 0 Then
@@ -262,10 +264,10 @@ Public Class frmEditAirfields
 
     Private Sub btnNewRunway_Click(sender As Object, e As EventArgs) Handles btnNewRunway.Click
         If cmbAirfieldList.SelectedIndex >= 0 Then
-            If txbRunwayBearing.Text <> "" And txbRunwayBearingOtherend.Text <> "" Then
+            If IsNumeric(txbRunwayBearing.Text) And IsNumeric(txbRunwayBearingOtherend.Text) Then
                 If cmbLCR.SelectedIndex <> -1 Then
-                    ' CInt throws on non-numeric bearing text, and nothing is added in that case.
-                    ' Decimal text is rounded, to even on .5.
+                    ' Empty or non-numeric bearing text adds nothing and is reported. Decimal text
+                    ' is rounded, to even on .5.
                     AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways.Add(New Runway(CInt(txbRunwayBearing.Text), CInt(txbRunwayBearingOtherend.Text), cmbLCR.SelectedIndex))
 
                 Else
@@ -419,6 +421,7 @@ Public Class frmEditAirfields
             ' Replaces the whole entry with a new RadioChannels built from the boxes, with the
             ' channel upper-cased as when adding.
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios(cmbRadioFreqList.SelectedIndex) = New RadioChannels(txbRadioWho.Text, txbRadioChannel.Text.ToUpper, TxbRadioFreq.Text)
+            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
             rePopulateCore()
         End If
     End Sub
@@ -449,12 +452,15 @@ Public Class frmEditAirfields
 
     Private Sub btnSaveRunwayEdit_Click(sender As Object, e As EventArgs) Handles btnSaveRunwayEdit.Click
         If cmbAirfieldList.SelectedIndex >= 0 And cmbRwyList.SelectedIndex >= 0 Then
-            ' CInt throws on empty or non-numeric bearing text. The selected side index is stored
-            ' as it is.
-            AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways(cmbRwyList.SelectedIndex) = New Runway(CInt(txbRunwayBearing.Text), CInt(txbRunwayBearingOtherend.Text), cmbLCR.SelectedIndex)
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
-            cmbRwyList.Text = ""
-            rePopulateCore()
+            ' Empty or non-numeric bearing text saves nothing and is reported, as when adding. The
+            ' selected side index is stored as it is.
+            If IsNumeric(txbRunwayBearing.Text) And IsNumeric(txbRunwayBearingOtherend.Text) Then
+                AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways(cmbRwyList.SelectedIndex) = New Runway(CInt(txbRunwayBearing.Text), CInt(txbRunwayBearingOtherend.Text), cmbLCR.SelectedIndex)
+                frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+                cmbRwyList.Text = ""
+                rePopulateCore()
+            Else NothingToSave()
+            End If
         Else
             DropDownListTypingError()
         End If
@@ -628,11 +634,16 @@ Public Class frmEditAirfields
     End Sub
 
     Private Sub btnDeletAirWpt_Click(sender As Object, e As EventArgs) Handles btnDeletAirWpt.Click
-        ' Needs both an airfield and a waypoint selected; with either index at -1 this throws.
-        AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.RemoveAt(cmbAFWaypointList.SelectedIndex)
-        rePopulateCore()
-        rePopulateDependants()
-        DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
+        ' Needs both an airfield and a waypoint selected, as the other deletes do.
+        If cmbAirfieldList.SelectedIndex >= 0 And cmbAFWaypointList.SelectedIndex >= 0 Then
+            AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.RemoveAt(cmbAFWaypointList.SelectedIndex)
+            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            rePopulateCore()
+            rePopulateDependants()
+            DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
+        Else
+            MismatchCantSaveorDelete()
+        End If
 
 
     End Sub
@@ -681,6 +692,7 @@ Public Class frmEditAirfields
             dblclick = New Point(xcalc, ycalc) 'THATS THE LOCATION for 'dblclick'!
 
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Add((New AirFieldWaypoint(dblclick, cmbAirfieldList.SelectedIndex)))
+            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
             rePopulateCore()
             rePopulateDependants()
             DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)

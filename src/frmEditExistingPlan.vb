@@ -21,6 +21,7 @@ Public Class frmEditExistingPlan
     Private Sub cmbFlightPlanList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFlightPlanList.SelectedIndexChanged
         ' Aircraft may be Nothing; Pilot and Name are read only when it is set.
         If IsNothing(AllMissionflightplans.ListOfAllPlans(cmbFlightPlanList.SelectedIndex).Aircraft) Then
+            lblIDriver.Text = "Pilot:"
             lblAircraft.Text = "No Aircraft Assigned"
         Else
             lblIDriver.Text = "Pilot:" & AllMissionflightplans.ListOfAllPlans(cmbFlightPlanList.SelectedIndex).Aircraft.Pilot.Callsign

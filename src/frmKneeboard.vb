@@ -16,9 +16,10 @@ Public Class frmKneeboard
                 pbKneeboard.Load(PlateFile(Airfield(ViewPos)))
             Catch
                 MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
-                ' An image that fails to load is dropped from the list, so the entry after it
-                ' moves to ViewPos.
+                ' An image that fails to load is dropped from the list. Nothing is shown, so the
+                ' count reads 0 and Next shows the entry that moved up into the first place.
                 Airfield.RemoveAt(ViewPos)
+                ViewPos = -1
             End Try
             ' Shown 1-based: ViewPos 0 with three images reads "1 of 3".
             lblNumOfNum.Text = ViewPos + 1 & " of " & Airfield.Count
@@ -73,6 +74,8 @@ Public Class frmKneeboard
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
+                    ' Back to the first place, where it was before wrapping.
+                    ViewPos = 0
                 End Try
 
             End If
@@ -92,6 +95,9 @@ Public Class frmKneeboard
                 Catch
                     MsgBox("Could not find image " & Airfield(ViewPos) & " File moved or was not saved under the Saved Packages Folder")
                     Airfield.RemoveAt(ViewPos)
+                    ' The image before it is still the one shown; the next Next shows the entry
+                    ' that moved up into its place.
+                    ViewPos -= 1
                 End Try
 
             Else

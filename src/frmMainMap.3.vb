@@ -237,17 +237,17 @@ Partial Public Class frmMainMap
         ' list.
         Dim TestRetColDivert As CollisionDetectionItem = DetectAirfieldCollisionsFromDivert(WptToAdd.MyPoint)
         If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
-            ThisAircraftFP.WaypointsList(0).TakeOffFrom = TestRetColDivert.WhereIsIt
-            ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = True
-            ThisAircraftFP.WaypointsList(0).IAmTakingOffFromWpt = False
+            WptToAdd.TakeOffFrom = TestRetColDivert.WhereIsIt
+            WptToAdd.AmITakingOffFromAirfield = True
+            WptToAdd.IAmTakingOffFromWpt = False
         End If
 
         If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
 
-            ThisAircraftFP.WaypointsList(0).TakeOffFrom = TestRetColDivert.WhereIsIt
-            ThisAircraftFP.WaypointsList(0).TakeOffFromWPT = TestRetColDivert.EntryAndExitList
-            ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = False
-            ThisAircraftFP.WaypointsList(0).IAmTakingOffFromWpt = True
+            WptToAdd.TakeOffFrom = TestRetColDivert.WhereIsIt
+            WptToAdd.TakeOffFromWPT = TestRetColDivert.EntryAndExitList
+            WptToAdd.AmITakingOffFromAirfield = True
+            WptToAdd.IAmTakingOffFromWpt = True
         End If
         ThisAircraftFP.WaypointJustAdded()
 
@@ -660,6 +660,7 @@ Partial Public Class frmMainMap
 
         ' Every Draw method paints through myGraphics, so this new Graphics must exist before any
         ' of the calls below.
+        If Not IsNothing(myGraphics) Then myGraphics.Dispose()
         myGraphics = MapPbox.CreateGraphics()
         GC.Collect()
 

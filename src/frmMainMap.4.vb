@@ -60,8 +60,8 @@ Partial Public Class frmMainMap
     End Sub
 
     Public Sub DrawFlightPlansOnMapasLegs(WithDetails As Boolean)
-        ' Set once before the loop and never reset per leg. After the first refuel or bingo leg,
-        ' every later leg keeps that pen, even if it has no warning flag of its own.
+        ' Each leg starts from the plan pen, so only a leg with a warning flag of its own is drawn
+        ' in the warning colour.
         Dim ThisLegPen As Pen = DefaultPlanPen
         Dim mypoint As Point
 
@@ -76,6 +76,7 @@ Partial Public Class frmMainMap
                 ' values. It runs once per leg, not once per plan.
                 ThisAircraftFP.CompleteLegAndWptCalculations()
 
+                ThisLegPen = DefaultPlanPen
                 If ThisAircraftFP.LegsList(C).NeedsToRefuel = True Then
                     ThisLegPen = DefaultFuelWarnPen
                 End If
@@ -317,7 +318,9 @@ Partial Public Class frmMainMap
                     ' Shadow effect: the coloured "S" is drawn 1 px right of the black ghost "S"
                     ' drawn just before it. SmokeBrush is used as an index into SmokeColourList,
                     ' so it must be in range or the list throws.
-                    myGraphics.DrawString("S", SmokeDetailsFont, New SolidBrush(SmokeColourList(MapObjects(B).SmokeBrush)), New Point(MapObjects(B).ThisMapItemLocation.X - SmokeOffset + 1, MapObjects(B).ThisMapItemLocation.Y - SmokeOffset))
+                    Using SmokeBrush As New SolidBrush(SmokeColourList(MapObjects(B).SmokeBrush))
+                        myGraphics.DrawString("S", SmokeDetailsFont, SmokeBrush, New Point(MapObjects(B).ThisMapItemLocation.X - SmokeOffset + 1, MapObjects(B).ThisMapItemLocation.Y - SmokeOffset))
+                    End Using
 
                 Case 2
                     MySymbol.X = MapObjects(B).ThisMapItemLocation.X - RWRSpikeOffset

@@ -332,9 +332,12 @@ Partial Public Class frmMainMap
         ' This also runs after a cancelled dialog. It then uses the last loaded map's size and is
         ' skipped only when no map was ever loaded.
         If Not MapOriginalWidth.Equals(0) Then
+            ' The last blank map is let go unless the box still shows it.
+            If Not IsNothing(ICANTSEE) AndAlso ICANTSEE IsNot MapPbox.Image Then ICANTSEE.Dispose()
             ICANTSEE = New System.Drawing.Bitmap(MapOriginalWidth, MapOriginalHeight, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
             Dim g As Graphics = Graphics.FromImage(ICANTSEE)
             g.Clear(Color.White)
+            g.Dispose()
             GC.Collect()
         End If
         ' These steps run whether or not a file was chosen.

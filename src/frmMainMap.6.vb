@@ -292,9 +292,9 @@ Partial Public Class frmMainMap
         End If
 
         If CollisionEpicentre.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
-            ThisAircraftFP.WaypointsList(0).TakeOffFrom = CInt(CollisionEpicentre.WhatItem)
+            ThisAircraftFP.WaypointsList(0).TakeOffFrom = CollisionEpicentre.WhereIsIt
             ThisAircraftFP.WaypointsList(0).TakeOffFromWPT = CollisionEpicentre.EntryAndExitList
-            ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = False
+            ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = True
             ThisAircraftFP.WaypointsList(0).IAmTakingOffFromWpt = True
         End If
     End Sub
@@ -568,12 +568,13 @@ Partial Public Class frmMainMap
     End Sub
     ''' <summary>
     ''' With textbox input, the values are taken only when all three boxes are filled. Otherwise the
-    ''' previous values are kept. Non-numeric text makes CInt throw.
+    ''' previous values are kept. The box holds the burn per hour, so it is turned into per minute.
+    ''' Non-numeric text makes CInt throw.
     ''' </summary>
     Public Sub QuickLoiterAndRangeDisplay(WasFromTEXTBOXESGui As Boolean)
         If WasFromTEXTBOXESGui = True Then
             If Not SpeedInTb.Text = "" And Not CurFuelTb.Text = "" And Not PPHTb.Text = "" Then
-                PPMCalculated = CInt(PPHTb.Text)
+                PPMCalculated = CInt(CInt(PPHTb.Text) / 60)
                 FuelCalculated = CInt(CurFuelTb.Text)
                 SpeedCalculated = CInt(SpeedInTb.Text)
             End If
@@ -594,7 +595,9 @@ Partial Public Class frmMainMap
     ''' </summary>
     Public Sub CalculateLegFuel(Spd As Integer, Ful As Integer, Ppm As Integer)
 
-        ' A Ppm of zero makes this division infinite or NaN, and CInt then throws.
+        ' With no burn (a Ppm of zero) there is nothing to work out, and the labels are left as
+        ' they are.
+        If Ppm = 0 Then Exit Sub
         MinutesCalculated = CInt(Ful / Ppm)
         RangeCalculated = (Spd / 60) * MinutesCalculated
         TimerLbl.Text = "Loiter Time Min:" & MinutesCalculated

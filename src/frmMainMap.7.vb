@@ -15,9 +15,10 @@ Partial Public Class frmMainMap
             FlightTimer.Dispose()
             TimerBtn.Text = "Start Timer"
         Else
-            ' The timer starts only when all three boxes are numeric; otherwise the click does
-            ' nothing. Decimal input is rounded when it is stored in the Integer fields.
-            If IsNumeric(CurFuelTb.Text) And IsNumeric(PPHTb.Text) And IsNumeric(SpeedInTb.Text) Then
+            ' The timer starts only when all three boxes are numeric and the burn is not zero;
+            ' otherwise the click does nothing. Decimal input is rounded when it is stored in the
+            ' Integer fields.
+            If IsNumeric(CurFuelTb.Text) And IsNumeric(PPHTb.Text) And IsNumeric(SpeedInTb.Text) AndAlso CInt(PPHTb.Text) <> 0 Then
                 timerfirstrun = True
                 ' The first tick fires after 1000 ms and then every 1000 ms. The direct call below
                 ' fills the labels without waiting for that first tick.
@@ -34,12 +35,17 @@ Partial Public Class frmMainMap
 
     End Sub
     ''' <summary>
-    ''' Runs on a thread-pool thread once a second, and once directly from TimerBtn_Click. "/" is
-    ''' floating division, and each result is rounded when it is stored in an Integer. Example: fuel
-    ''' 3000, PPH 1200 and speed 240 give fuelminutes 150, TimerTickTockFuel 2980,
-    ''' TimerTickTockMinutes 150 and TimerTickTockRange 600.
+    ''' Called on a thread-pool thread once a second, and once directly from TimerBtn_Click; a tick
+    ''' is handed to the UI thread, which owns the boxes and the timer fields. "/" is floating
+    ''' division, and each result is rounded when it is stored in an Integer. Example: fuel 3000,
+    ''' PPH 1200 and speed 240 give fuelminutes 150, TimerTickTockFuel 2980, TimerTickTockMinutes
+    ''' 150 and TimerTickTockRange 600.
     ''' </summary>
     Sub TimerUpdateFlight(o As Object)
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.Threading.TimerCallback(AddressOf TimerUpdateFlight), o)
+            Exit Sub
+        End If
         Dim fuelminutes As Integer = (Timerfuel / TimerPPH) * 60 'calculated by looking at our post flight fuel vs how much fuel we use per hour
 
         Dim SpeedinMin As Double = TimerSpeed / 60 'speed in minuts multiplied by fuelminutes to give us range of MiL for now
@@ -47,9 +53,9 @@ Partial Public Class frmMainMap
         TimerTickTockMinutes = (Timerfuel / TimerPPH) * 60
         TimerTickTockRange = (TimerSpeed / 60) * fuelminutes
         ' The textboxes are re-read after the values above are computed, so the next tick works
-        ' from the fuel shown on screen. CurFuelTb only changes when the display refreshes, so
-        ' fuel drops by one minute's burn per refresh, not per tick.
-        If IsNumeric(CurFuelTb.Text) And IsNumeric(PPHTb.Text) And IsNumeric(SpeedInTb.Text) Then
+        ' from the fuel shown on screen; a burn of zero is not taken. CurFuelTb only changes when
+        ' the display refreshes, so fuel drops by one minute's burn per refresh, not per tick.
+        If IsNumeric(CurFuelTb.Text) And IsNumeric(PPHTb.Text) And IsNumeric(SpeedInTb.Text) AndAlso CInt(PPHTb.Text) <> 0 Then
             TimerSpeed = SpeedInTb.Text
             Timerfuel = CurFuelTb.Text
             TimerPPH = PPHTb.Text
@@ -360,10 +366,9 @@ Partial Public Class frmMainMap
 
     Private Sub RulerEditTextbox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles RulerEditTextbox.KeyPress
 
-        ' Enter with text measures the current ruler leg in pixels before the typed value is
-        ' stored, so PixelLength and NmPerPixel refer to the same leg. The text is converted
-        ' implicitly, so it must be numeric.
-        If e.KeyChar = vbCr And RulerEditTextbox.Text <> "" Then
+        ' Enter with a number measures the current ruler leg in pixels before the typed value is
+        ' stored, so PixelLength and NmPerPixel refer to the same leg. Other text stays in the box.
+        If e.KeyChar = vbCr And IsNumeric(RulerEditTextbox.Text) Then
             CurrentRuler.PixelLength = CurrentRuler.MeasureDrawnPathInPixels(ThisRulerLeg.StartPoint, ThisRulerLeg.EndPoint)
             CurrentRuler.NmPerPixel = RulerEditTextbox.Text
             RulerEditTextbox.Enabled = False

@@ -442,7 +442,7 @@ Partial Public Class frmMainMap
     Public Sub SavingMapPackageToDisk(ByVal Pack As MissionFlightPlan)        'To DISK NOTTTT MEMORY.
         'Create new Save File dialog.
         Dim SaveFileDialog1 As New SaveFileDialog
-        Dim fs As Stream
+        Dim fs As Stream = Nothing
         Dim bf As New BinaryFormatter
         Dim ms As New MemoryStream
         SaveFileDialog1.Title = "Save File"
@@ -456,13 +456,12 @@ Partial Public Class frmMainMap
         SaveFileDialog1.ShowDialog()
         If isEditingAPlan = False Then
             If Not SaveFileDialog1.FileName = "" Then
-                fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
-
                 Try
+                    fs = New FileStream(SaveFileDialog1.FileName, FileMode.Create)
                     bf.Serialize(fs, Pack) 'Serialize
                     fs.Close()
                 Catch ex As Exception                               'on error
-                    fs.Close()
+                    If Not IsNothing(fs) Then fs.Close()
                     MsgBox(ex.ToString)                                           'on error, error message
                 End Try
 
@@ -474,10 +473,11 @@ Partial Public Class frmMainMap
     End Sub
     Public Sub LoadingingMapPackageToDisk(ByVal AllofitPotter As Boolean)
         Dim OpenFileDialog1 As New OpenFileDialog
-        Dim fs As Stream
+        Dim fs As Stream = Nothing
         Dim bf As New BinaryFormatter
         Dim ms As New MemoryStream
         Dim ItLoads As Boolean = True
+        bf.Binder = New ClsRequiredClasses.SavedFileBinder
         OpenFileDialog1.Title = "Open File"
         OpenFileDialog1.InitialDirectory = DG.SavedPackagesFullpath
 
@@ -496,6 +496,7 @@ Partial Public Class frmMainMap
                 fs.Close()
 
             Catch ex As Exception
+                If Not IsNothing(fs) Then fs.Close()
                 MsgBox(ex.ToString & "Could not load File")
                 ItLoads = False
             End Try
@@ -536,6 +537,7 @@ Partial Public Class frmMainMap
             Dim Cleaner As Graphics = Drawing.Graphics.FromImage(ICANTSEE)
             Dim cc As Color = Color.White
             Cleaner.Clear(cc)
+            Cleaner.Dispose()
             GC.Collect()
         End If
         Me.MapLoadedCopyBMP = MapPbox.Image

@@ -7,7 +7,7 @@ Partial Public Class frmMainMap
     'Required by the Windows Form Designer
 
     Public Sub SavingPilotToDisk(Pilot As ClsRequiredClasses.AssignedPilot)
-        Dim SavingMapStream As System.IO.Stream
+        Dim SavingMapStream As System.IO.Stream = Nothing
         Dim DataPackageSaveDialogue As New SaveFileDialog()
         Dim DataPackageBinaryFormatter As New BinaryFormatter
         Dim DataPackageMemStream As New MemoryStream()
@@ -18,21 +18,22 @@ Partial Public Class frmMainMap
         DataPackageSaveDialogue.RestoreDirectory = True
         DataPackageSaveDialogue.ShowDialog()
         If DataPackageSaveDialogue.FileName <> "" Then
-            SavingMapStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
             Try
+                SavingMapStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
                 DataPackageBinaryFormatter.Serialize(SavingMapStream, Pilot)
                 SavingMapStream.Close()
             Catch objExcepcion As Exception
-                SavingMapStream.Close()
+                If Not IsNothing(SavingMapStream) Then SavingMapStream.Close()
                 MsgBox(objExcepcion.ToString)
             End Try
         End If
     End Sub
     Public Sub LoadingPilotToDisk()
-        Dim LoadingPilotStream As System.IO.Stream
+        Dim LoadingPilotStream As System.IO.Stream = Nothing
         Dim LoadingPilotBF As New BinaryFormatter
         Dim LoadingPilotSDialog As New OpenFileDialog
         Dim DataPackageMemStream As New MemoryStream()
+        LoadingPilotBF.Binder = New ClsRequiredClasses.SavedFileBinder
         LoadingPilotSDialog.Title = "Open File"
         LoadingPilotSDialog.InitialDirectory = DG.SavedPackagesFullpath
         LoadingPilotSDialog.Filter = "spt files (*.spt)|*.spt|All files (*.*)|*.*"
@@ -47,12 +48,13 @@ Partial Public Class frmMainMap
                 ListOfAvailablePilots.Add(CType(LoadingPilotBF.Deserialize(LoadingPilotStream), ClsRequiredClasses.AssignedPilot))
                 LoadingPilotStream.Close()
             Catch ex As Exception
+                If Not IsNothing(LoadingPilotStream) Then LoadingPilotStream.Close()
                 MsgBox(ex.ToString & "Could not load File")
             End Try
         End If
     End Sub
     Public Sub SavingAircraftToDisk()
-        Dim SavingAircraftStream As System.IO.Stream
+        Dim SavingAircraftStream As System.IO.Stream = Nothing
         Dim DataPackageSaveDialogue As New SaveFileDialog()
         Dim SavingAircraftBinaryFormatter As New BinaryFormatter
         Dim DataPackageMemStream As New MemoryStream()
@@ -65,18 +67,18 @@ Partial Public Class frmMainMap
         DataPackageSaveDialogue.RestoreDirectory = True
         DataPackageSaveDialogue.ShowDialog()
         If DataPackageSaveDialogue.FileName <> "" Then
-            SavingAircraftStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
             Try
+                SavingAircraftStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
                 SavingAircraftBinaryFormatter.Serialize(SavingAircraftStream, NewlyAddedAircraft)
                 SavingAircraftStream.Close()
             Catch objExcepcion As Exception
-                SavingAircraftStream.Close()
+                If Not IsNothing(SavingAircraftStream) Then SavingAircraftStream.Close()
                 MsgBox(objExcepcion.ToString)
             End Try
         End If
     End Sub
     Public Sub SavingAllAircraftToDisk()
-        Dim SavingAircraftStream As System.IO.Stream
+        Dim SavingAircraftStream As System.IO.Stream = Nothing
         Dim DataPackageSaveDialogue As New SaveFileDialog()
         Dim SavingAircraftBinaryFormatter As New BinaryFormatter
         Dim DataPackageMemStream As New MemoryStream()
@@ -89,12 +91,12 @@ Partial Public Class frmMainMap
         DataPackageSaveDialogue.RestoreDirectory = True
         DataPackageSaveDialogue.ShowDialog()
         If DataPackageSaveDialogue.FileName <> "" Then
-            SavingAircraftStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
             Try
+                SavingAircraftStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
                 SavingAircraftBinaryFormatter.Serialize(SavingAircraftStream, NewlyAddedAircraft)
                 SavingAircraftStream.Close()
             Catch objExcepcion As Exception
-                SavingAircraftStream.Close()
+                If Not IsNothing(SavingAircraftStream) Then SavingAircraftStream.Close()
                 MsgBox(objExcepcion.ToString)
             End Try
         End If
@@ -113,10 +115,11 @@ Partial Public Class frmMainMap
     End Sub
 
     Private Sub LoadCustomAircraftToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadCustomAircraftToolStripMenuItem.Click
-        Dim LoadingAircraftStream As System.IO.Stream
+        Dim LoadingAircraftStream As System.IO.Stream = Nothing
         Dim LoadingAircraftBF As New BinaryFormatter
         Dim LoadingAircraftSDialog As New OpenFileDialog
         Dim DataPackageMemStream As New MemoryStream()
+        LoadingAircraftBF.Binder = New ClsRequiredClasses.SavedFileBinder
         LoadingAircraftSDialog.Title = "Open File"
         LoadingAircraftSDialog.InitialDirectory = DG.SavedPackagesFullpath
         LoadingAircraftSDialog.Filter = "spa files (*.spa)|*.spa|All files (*.*)|*.*"
@@ -137,6 +140,7 @@ Partial Public Class frmMainMap
                     LoadingAircraftFromDisk(TryCast(loaded, ClsRequiredClasses.Aircraft))
                 End If
             Catch ex As Exception
+                If Not IsNothing(LoadingAircraftStream) Then LoadingAircraftStream.Close()
                 MsgBox(ex.ToString & "Could not load File")
             End Try
         End If
@@ -247,7 +251,7 @@ Partial Public Class frmMainMap
     End Sub
 
     Private Sub SavePilotRosterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavePilotRosterToolStripMenuItem.Click
-        Dim SavingMapStream As System.IO.Stream
+        Dim SavingMapStream As System.IO.Stream = Nothing
         Dim DataPackageSaveDialogue As New SaveFileDialog()
         Dim DataPackageBinaryFormatter As New BinaryFormatter
         Dim DataPackageMemStream As New MemoryStream()
@@ -258,22 +262,23 @@ Partial Public Class frmMainMap
         DataPackageSaveDialogue.RestoreDirectory = True
         DataPackageSaveDialogue.ShowDialog()
         If DataPackageSaveDialogue.FileName <> "" Then
-            SavingMapStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
             Try
+                SavingMapStream = New FileStream(DataPackageSaveDialogue.FileName, FileMode.Create)
                 DataPackageBinaryFormatter.Serialize(SavingMapStream, ListOfAvailablePilots)
                 SavingMapStream.Close()
             Catch objExcepcion As Exception
-                SavingMapStream.Close()
+                If Not IsNothing(SavingMapStream) Then SavingMapStream.Close()
                 MsgBox(objExcepcion.ToString)
             End Try
         End If
     End Sub
 
     Private Sub LoadPilotRosterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadPilotRosterToolStripMenuItem.Click
-        Dim LoadingPilotStream As System.IO.Stream
+        Dim LoadingPilotStream As System.IO.Stream = Nothing
         Dim LoadingPilotBF As New BinaryFormatter
         Dim LoadingPilotSDialog As New OpenFileDialog
         Dim DataPackageMemStream As New MemoryStream()
+        LoadingPilotBF.Binder = New ClsRequiredClasses.SavedFileBinder
         LoadingPilotSDialog.Title = "Open File"
         LoadingPilotSDialog.InitialDirectory = DG.SavedPackagesFullpath
         LoadingPilotSDialog.Filter = "spr files (*.spr)|*.spr|All files (*.*)|*.*"
@@ -287,6 +292,7 @@ Partial Public Class frmMainMap
                 LoadingPilotStream.Close()
 
             Catch ex As Exception
+                If Not IsNothing(LoadingPilotStream) Then LoadingPilotStream.Close()
                 MsgBox(ex.ToString)
             End Try
         End If

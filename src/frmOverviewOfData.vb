@@ -17,7 +17,7 @@ Public Class frmOverviewOfData
         If WhatToSaveinpackage.ListOfMapObjects.Count > 0 Then chbMapObjects.Checked = True
         If WhatToSaveinpackage.ListOfMapConcepts.Count > 0 Then chbMapConcepts.Checked = True
         If WhatToSaveinpackage.ListOfMapWaypoints.Count > 0 Then chbMapWaypoints.Checked = True
-        If WhatToSaveinpackage.MapPackageIncluded.AirfieldsList.Count > 0 Then chbAirfields.Checked = True
+        If Not IsNothing(WhatToSaveinpackage.MapPackageIncluded) AndAlso WhatToSaveinpackage.MapPackageIncluded.AirfieldsList.Count > 0 Then chbAirfields.Checked = True
         If Not IsNothing(WhatToSaveinpackage.MapPackageIncluded) Then chbMap.Checked = True
 
 

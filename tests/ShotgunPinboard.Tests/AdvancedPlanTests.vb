@@ -49,6 +49,16 @@ Public Class AdvancedPlanTests
             End Sub)
         Dim Leg = Plan.LegsList(1)
         Assert.Equal({"Push", "350", "70", "CAP", "True"}, {Leg.MySavedName, CStr(Leg.PlannedSpeed), CStr(Leg.PPMFuelUsage), Leg.MyTask.ToString, CStr(Leg.RefuellingatEndOfLeg)})
+        ' Emptied number boxes keep the leg's figures; the name is still saved.
+        Run(Sub()
+                Editor.EditLegCbx.SelectedIndex = 1
+                Editor.txbLegName.Text = "Hold"
+                Editor.txbLegPlanSpeed.Text = ""
+                Editor.txbPPM.Text = ""
+                Editor.TxbLegExtraTime.Text = ""
+                Editor.btnSaveLegEdit.PerformClick()
+            End Sub)
+        Assert.Equal({"Hold", "350", "70"}, {Leg.MySavedName, CStr(Leg.PlannedSpeed), CStr(Leg.PPMFuelUsage)})
         Dim Fuel = Plan.LegsList.Select(Function(l) l.FuelAtStart).ToList()
         Run(Sub()
                 Editor.EditLegCbx.SelectedIndex = 1
@@ -83,6 +93,24 @@ Public Class AdvancedPlanTests
                 Editor.btnSaveFlightPlanData.PerformClick()
             End Sub)
         Assert.Equal({"Colt", "CAS", "545"}, {Plan.PlanName, Plan.MyTask.ToString, CStr(Plan.ZuluTime)})
+        ' An emptied Zulu box saves no time.
+        Run(Sub()
+                Editor.txbZuluTime.Text = ""
+                Editor.btnSaveFlightPlanData.PerformClick()
+            End Sub)
+        Assert.Equal(0, Plan.ZuluTime)
+    End Sub
+
+    <Fact>
+    Public Sub ClimbRateIsFeetPerMinuteAfterASpeedChange()
+        Dim Leg As New FlightLeg()
+        Leg.PlannedSpeed = 480
+        Leg.Distance = 120
+        Leg.CalculateRates(0, 6000)
+        Assert.Equal(400, Leg.RateFPM)
+        Leg.PlannedSpeed = 240
+        Assert.Equal(30, Leg.TimeFlyingLeg)
+        Assert.Equal(200, Leg.RateFPM)
     End Sub
 
     <Fact>
@@ -120,6 +148,9 @@ Public Class AdvancedPlanTests
         Assert.Empty(Lead)
         Assert.Null(Plan.FlightsExternalRadioContactFreqNum)
         Assert.Equal("No Radio Frequency", Plan.FlightsRadioContact)
+        ' A channel on a plan with no aircraft yet names no crew.
+        Dim NoAircraft As New AircraftFlightplan("Dodge") With {.FlightsExternalRadioContactFreqNum = New RadioChannels("Dodge", "UHF2", "262.0")}
+        Assert.Equal("No Radio Frequency", NoAircraft.FlightsRadioContact)
     End Sub
 
     <Fact>

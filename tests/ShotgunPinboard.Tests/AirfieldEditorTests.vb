@@ -2,15 +2,27 @@ Public Class AirfieldEditorTests
     Private Main As frmMainMap
     Private Editor As frmEditAirfields
 
-    ''' <summary>One airfield at (400, 300) made in Create Airfields Mode, open in Edit Airfield Details.</summary>
+    ''' <summary>
+    ''' One airfield at (400, 300) made in Create Airfields Mode, with the map showing airfields and
+    ''' their waypoints, open in Edit Airfield Details beside that part of the map.
+    ''' </summary>
     Private Sub OpenOnAnAirfield()
         Main = MainWindowWithMap()
         Run(Sub() Main.CreateToolStripMenuItem.PerformClick())
         RightClickAndChoose(Main, New Point(400, 300), Main.AddAirfieldToolStripMenuItem)
+        Run(Sub() Main.chbAfWithWpt.Checked = True)
         Run(Sub() Main.EditToolStripMenuItem.PerformClick())
         Pump()
         Editor = OnUi(Function() Forms.frmEditAirfields)
+        Run(Sub() Editor.Left = 880)
+        Pump()
     End Sub
+
+    ''' <summary>The colours the main map shows in an area, drawing on top of it included.</summary>
+    Private Function MapShows(Area As Rectangle) As List(Of Color)
+        Dim Shot = Screenshot(Main.MapPbox, Area)
+        Return Enumerable.Range(0, Area.Width * Area.Height).Select(Function(I) Shot.GetPixel(I Mod Area.Width, I \ Area.Width)).ToList()
+    End Function
 
     Private Function Field() As AirFields
         Return Main.GimmeDemAirfieldsYah()(0)
@@ -42,6 +54,17 @@ Public Class AirfieldEditorTests
                 Editor.btnNewRunway.PerformClick()
             End Sub)
         Assert.Equal("3L 21R", Field.AllRunways.Single().RunwayName)
+        ' A bearing that is not a number is reported; nothing is added or changed.
+        Run(Sub()
+                Editor.txbRunwayBearing.Text = "N"
+                Editor.txbRunwayBearingOtherend.Text = "21"
+                Editor.btnNewRunway.PerformClick()
+                Editor.cmbRwyList.SelectedIndex = 0
+                Editor.txbRunwayBearing.Text = ""
+                Editor.btnSaveRunwayEdit.PerformClick()
+            End Sub)
+        Assert.Equal({"Could not save. No Data", "Could not save. No Data"}, Messages.Skip(Messages.Count - 2))
+        Assert.Equal("3L 21R", Field.AllRunways.Single().RunwayName)
         Run(Sub()
                 Editor.cmbRwyList.SelectedIndex = 0
                 Editor.txbRunwayBearing.Text = "4"
@@ -67,12 +90,16 @@ Public Class AirfieldEditorTests
                 Editor.btnAddFreq.PerformClick()
             End Sub)
         Assert.Equal("Tower UHF 327.0", Field.AllRadios.Single().FullString)
+        ' The airfield's details on the map, the radio line among them.
+        Dim Details As New Rectangle(415, 265, 200, 100)
+        Dim Before = MapShows(Details)
         Run(Sub()
                 Editor.cmbRadioFreqList.SelectedIndex = 0
                 Editor.txbRadioWho.Text = "Ground"
                 Editor.btnSaveRadioEdit.PerformClick()
             End Sub)
         Assert.Equal("Ground UHF 327.0", Field.AllRadios.Single().FullString)
+        Assert.NotEqual(Before, MapShows(Details))
         Run(Sub()
                 Editor.cmbRadioFreqList.SelectedIndex = 0
                 Editor.btnDeleteSelectedFrequency.PerformClick()
@@ -85,9 +112,16 @@ Public Class AirfieldEditorTests
         OpenOnAnAirfield()
         Dim Box = Editor.EditWaypointpBox
         Dim Middle = OnUi(Function() New Point(CInt(Box.Width / 2), CInt(Box.Height / 2)))
+        ' Delete with no waypoint to delete is reported.
+        Run(Sub() Editor.btnDeletAirWpt.PerformClick())
+        Assert.StartsWith("There is a mismatch", Messages.Last)
+        ' The waypoint's diamond on the map, drawn in black and grey.
+        Dim Diamond = Function() MapShows(New Rectangle(343, 293, 15, 15)).Where(Function(c) c.R < 180 AndAlso c.G < 180 AndAlso c.B < 180).Count
+        Assert.Equal(0, Diamond())
         RightClick(Box, New Point(Middle.X - 50, Middle.Y))
         Run(Sub() Editor.AddAirfieldWaypointToolStripMenuItem.PerformClick())
         Assert.Equal(New Point(350, 300), Field.EntryAndExitPoints.Single().MyPoint)
+        Assert.True(Diamond() > 10)
         Run(Sub()
                 Editor.cmbAFWaypointList.SelectedIndex = 0
                 Editor.txbEntryPName.Text = "Gate"
@@ -103,6 +137,7 @@ Public Class AirfieldEditorTests
                 Editor.btnDeletAirWpt.PerformClick()
             End Sub)
         Assert.Empty(Field.EntryAndExitPoints)
+        Assert.Equal(0, Diamond())
     End Sub
 
     ''' <summary>Two plate images under Saved Packages, added to the airfield with Add/Edit Plates.</summary>

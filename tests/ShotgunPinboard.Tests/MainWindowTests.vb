@@ -58,6 +58,7 @@ Public Class MainWindowTests
         Dim Entry = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1))
         Assert.Equal("Test Jet TJ Viper", Entry.Text)
         Run(Sub() Entry.PerformClick())
+        Assert.Equal("Viper", OnUi(Function() Main.GETAIRCRAFTFP().Aircraft.AirCraftCallsign))
         Run(Sub() Entry.PerformClick())
         Dim First = OnUi(Function() Main.GETAIRCRAFTFP())
         Assert.Equal("Test Jet", First.Aircraft.Name)
@@ -70,6 +71,12 @@ Public Class MainWindowTests
         Assert.NotSame(First, Second)
         Assert.NotSame(First.Aircraft, Second.Aircraft)
         Assert.NotSame(Catalogue.Last, Second.Aircraft)
+        ' An aircraft with no fuel burn given can be chosen too.
+        Run(Sub()
+                Main.TakeNewAircraft(True, "Glider", "G1", 100, 120, 10000, 1000, 500, 0, CrewinAircraft.SingleSeat)
+                Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1).PerformClick()
+            End Sub)
+        Assert.Equal("Glider", OnUi(Function() Main.GETAIRCRAFTFP().Aircraft.Name))
     End Sub
 
     <Fact>
@@ -139,7 +146,79 @@ Public Class MainWindowTests
                 Assert.Equal("2980", Main.CurFuelTb.Text)
                 Main.TimerBtn.PerformClick()
                 Assert.Equal("Start Timer", Main.TimerBtn.Text)
+                ' With no burn the timer does not start.
+                Main.PPHTb.Text = "0"
+                Main.TimerBtn.PerformClick()
+                Assert.Equal("Start Timer", Main.TimerBtn.Text)
+                ' The quick display reads the box as burn per hour too: 3000 an hour is 50 a minute.
+                Main.CurFuelTb.Text = "6000"
+                Main.PPHTb.Text = "3000"
+                Main.SpeedInTb.Text = "300"
+                Main.QuickLoiterAndRangeDisplay(True)
+                Assert.Equal("Loiter Time Min:120", Main.TimerLbl.Text)
+                Assert.Equal("Range Till Bingo:600", Main.RangeLbl.Text)
             End Sub)
+    End Sub
+
+    ''' <summary>Two airfields, the second (index 1) at (400, 500) with a waypoint at (450, 500).</summary>
+    Private Function TwoAirfields() As frmMainMap
+        Dim Main = MainWindowWithMap()
+        Run(Sub() Main.CreateToolStripMenuItem.PerformClick())
+        RightClickAndChoose(Main, New Point(600, 300), Main.AddAirfieldToolStripMenuItem)
+        RightClickAndChoose(Main, New Point(400, 500), Main.AddAirfieldToolStripMenuItem)
+        RightClickAndChoose(Main, New Point(450, 500), Main.AddAirfieldWaypointToolStripMenuItem)
+        Run(Sub() Main.CreateToolStripMenuItem.PerformClick())
+        Return Main
+    End Function
+
+    <Fact>
+    Public Sub TakeOffWaypointsOnAnAirfieldRecordThatAirfield()
+        Dim Main = TwoAirfields()
+        ' A ruler from the airfield's waypoint, made the plan's first leg.
+        Run(Sub() Main.UseRulerBtn.PerformClick())
+        Mouse(Main.MapPbox, "Move", New Point(450, 500), MouseButtons.None)
+        Mouse(Main.MapPbox, "Down", New Point(450, 500))
+        Mouse(Main.MapPbox, "Move", New Point(200, 200))
+        Mouse(Main.MapPbox, "Up", New Point(200, 200))
+        Run(Sub() Main.StartFlightPlanBtn.PerformClick())
+        Mouse(Main.MapPbox, "Up", New Point(300, 300), MouseButtons.Right)
+        Assert.Equal("Add This Ruler as the first Leg of plan", OnUi(Function() Main.RightClickContextMenu.Items(0).Text))
+        RightClickAndChoose(Main, New Point(300, 300), Main.RightClickContextMenu.Items(0))
+        Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        Dim First = Plan.WaypointsList(0)
+        Assert.Equal({"1", "0", "True", "True"}, {CStr(First.TakeOffFrom), CStr(First.TakeOffFromWPT), CStr(First.AmITakingOffFromAirfield), CStr(First.IAmTakingOffFromWpt)})
+        ' Gap waypoints on the airfield and on its waypoint take off from there; the first stays as it was.
+        First.TakeOffFrom = 0
+        First.AmITakingOffFromAirfield = False
+        For Each Gap In {New Point(400, 500), New Point(450, 500)}
+            Run(Sub() Main.AddWaypointContextMenuClick(Gap, True))
+            Dim Added = Plan.WaypointsList.Last
+            Assert.Equal(1, Added.TakeOffFrom)
+            Assert.True(Added.AmITakingOffFromAirfield)
+            Assert.Equal(Gap.X = 450, Added.IAmTakingOffFromWpt)
+        Next
+        Assert.Equal(0, First.TakeOffFrom)
+        Assert.False(First.AmITakingOffFromAirfield)
+    End Sub
+
+    <Fact>
+    Public Sub OnlyTheLegShortOfFuelIsDrawnInTheWarningColour()
+        Dim Main = MainWindowWithMap()
+        Run(Sub() Main.TakeNewAircraft(True, "Test Jet", "TJ", 400, 600, 40000, 30000, 2200, 50, CrewinAircraft.SingleSeat))
+        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1).PerformClick())
+        Run(Sub() Main.StartFlightPlanBtn.PerformClick())
+        AddWaypoints(Main, New Point(100, 300), New Point(700, 300), New Point(800, 350))
+        Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        Assert.Equal({True, False}, Plan.LegsList.Select(Function(l) l.NeedsToRefuel))
+        Run(Sub() Main.RbViewLegs.Checked = True)
+        Dim Colours = Function(Around As Point)
+                          Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 4, Around.Y - 4, 9, 9))
+                          Return Enumerable.Range(0, 81).Select(Function(I) Shot.GetPixel(I Mod 9, I \ 9)).ToList()
+                      End Function
+        Assert.Contains(Colours(New Point(400, 300)), Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 60)
+        Dim Second = Colours(New Point(750, 325))
+        Assert.DoesNotContain(Second, Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 60)
+        Assert.Contains(Second, Function(c) c.R < 100 AndAlso c.G > 150 AndAlso c.B < 100)
     End Sub
 
     <Fact>

@@ -6,6 +6,15 @@ Public Class PilotAircraftMarkerTests
         Run(Sub() Main.CreatePilotToolStripMenuItem.PerformClick())
         Pump()
         Dim Create = OnUi(Function() Forms.frmCreatePilot)
+        ' A tail number that is not a whole number saves nobody.
+        Run(Sub()
+                Create.CallTxt.Text = "Ice"
+                Create.NmTxt.Text = "Ice Smith"
+                Create.txbPrefferedTailNum.Text = "1O1"
+                Create.SaveBtn.PerformClick()
+                Create.btnSaveToDisk.PerformClick()
+            End Sub)
+        Assert.Empty(Main.GiveMePilotRoster())
         For Each Entry In {("Maverick", DriverJob.WZO, Nothing), ("Goose", DriverJob.RIO, File)}
             Run(Sub()
                     Create.CallTxt.Text = Entry.Item1
@@ -39,10 +48,19 @@ Public Class PilotAircraftMarkerTests
         Run(Sub() Main.CreateCustomAndSaveToolStripMenuItem.PerformClick())
         Pump()
         FilesToChoose.Enqueue(File)
+        Dim Before = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count)
+        ' Text in a number box that is not a number is reported and nothing is made.
         Run(Sub()
                 Dim Create = Forms.frmCreateNewAircraft
                 Create.txbName.Text = "Phantom"
                 Create.txbNato.Text = "F-4E"
+                Create.txbCruise.Text = "4.8.0"
+                Create.btnSaveAircraft.PerformClick()
+            End Sub)
+        Assert.Equal("Speeds, ceiling, weight, fuel and PPM take numbers only", Messages.Last)
+        Assert.Equal(Before, OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count))
+        Run(Sub()
+                Dim Create = Forms.frmCreateNewAircraft
                 Create.txbCruise.Text = "480"
                 Create.txbPPM.Text = "90"
                 Create.txbAircraftCallsign.Text = "Ghost"

@@ -128,4 +128,24 @@ Public Class SaveLoadTests
         Assert.Equal(PackageSize, Catalogue().Count)
         Assert.Equal(PackageSize + 2, OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count))
     End Sub
+
+    <Fact>
+    Public Sub AFileHoldingAnotherKindOfObjectIsRefusedBeforeItIsMade()
+        Dim Main = NewMainWindow()
+        Run(Sub() Main.PilotsCreated(New AssignedPilot("Viper", "Mike Metcalf", DriverJob.Pilot, "CDR", 1)))
+        Dim Catalogue = CType(Peek(Main, "AllAircraft"), List(Of Aircraft)).Count
+        Dim File = TempFile("version.spm")
+        Using Stream = IO.File.Create(File)
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(Stream, New Version(1, 2))
+        End Using
+        For Each Load In {Main.LoadMapAndDataToolStripMenuItem, Main.LoadPilotToolStripMenuItem, Main.LoadPilotRosterToolStripMenuItem, Main.LoadCustomAircraftToolStripMenuItem}
+            Messages.Clear()
+            FilesToChoose.Enqueue(File)
+            Run(Sub() Load.PerformClick())
+            Assert.Contains("The file holds System.Version, which this program does not save.", Messages.Single())
+        Next
+        Assert.Equal("Viper", Main.GiveMePilotRoster().Single().Callsign)
+        Assert.Equal(Catalogue, CType(Peek(Main, "AllAircraft"), List(Of Aircraft)).Count)
+        Assert.Equal("Ready to Load a map", OnUi(Function() Main.lblMode.Text))
+    End Sub
 End Class
