@@ -4160,12 +4160,12 @@ Public Class MissionFlightPlan
 
     ''' <summary>
     ''' Given to the binary formatter before it reads a saved file: it makes only this program's own
-    ''' saved classes and the framework types they hold (lists, numbers, text, points, colours and
-    ''' the map image), and refuses any other type a file names before it is built.
+    ''' saved classes and the framework types they hold (lists, numbers, text, dates, points, colours
+    ''' and the map image), and refuses any other type a file names before it is built.
     ''' </summary>
     Public Class SavedFileBinder
         Inherits Runtime.Serialization.SerializationBinder
-        Private Shared ReadOnly FrameworkTypes As Type() = {GetType(String), GetType(Decimal), GetType(Date), GetType(List(Of )), GetType(Point), GetType(Size), GetType(Rectangle), GetType(Color), GetType(Bitmap)}
+        Private Shared ReadOnly FrameworkTypes As Type() = {GetType(String), GetType(Date), GetType(List(Of )), GetType(Point), GetType(Color), GetType(Bitmap)}
 
         Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
             Dim Found As Type = Type.GetType(typeName & ", " & assemblyName)

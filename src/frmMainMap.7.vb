@@ -66,8 +66,8 @@ Partial Public Class frmMainMap
 
     End Sub
     ''' <summary>
-    ''' Timer ticks arrive off the UI thread. Invoke moves the work onto the UI thread and blocks
-    ''' the tick until the controls are updated.
+    ''' TimerUpdateFlight already hands each tick to the UI thread; a call from any other thread
+    ''' would be moved there by Invoke, which blocks it until the controls are updated.
     ''' </summary>
     Sub updateDetailsfromTimer()
         If Me.InvokeRequired Then

@@ -18,12 +18,6 @@ Public Class AirfieldEditorTests
         Pump()
     End Sub
 
-    ''' <summary>The colours the main map shows in an area, drawing on top of it included.</summary>
-    Private Function MapShows(Area As Rectangle) As List(Of Color)
-        Dim Shot = Screenshot(Main.MapPbox, Area)
-        Return Enumerable.Range(0, Area.Width * Area.Height).Select(Function(I) Shot.GetPixel(I Mod Area.Width, I \ Area.Width)).ToList()
-    End Function
-
     Private Function Field() As AirFields
         Return Main.GimmeDemAirfieldsYah()(0)
     End Function
@@ -92,14 +86,14 @@ Public Class AirfieldEditorTests
         Assert.Equal("Tower UHF 327.0", Field.AllRadios.Single().FullString)
         ' The airfield's details on the map, the radio line among them.
         Dim Details As New Rectangle(415, 265, 200, 100)
-        Dim Before = MapShows(Details)
+        Dim Before = MapShows(Main, Details)
         Run(Sub()
                 Editor.cmbRadioFreqList.SelectedIndex = 0
                 Editor.txbRadioWho.Text = "Ground"
                 Editor.btnSaveRadioEdit.PerformClick()
             End Sub)
         Assert.Equal("Ground UHF 327.0", Field.AllRadios.Single().FullString)
-        Assert.NotEqual(Before, MapShows(Details))
+        Assert.NotEqual(Before, MapShows(Main, Details))
         Run(Sub()
                 Editor.cmbRadioFreqList.SelectedIndex = 0
                 Editor.btnDeleteSelectedFrequency.PerformClick()
@@ -116,7 +110,7 @@ Public Class AirfieldEditorTests
         Run(Sub() Editor.btnDeletAirWpt.PerformClick())
         Assert.StartsWith("There is a mismatch", Messages.Last)
         ' The waypoint's diamond on the map, drawn in black and grey.
-        Dim Diamond = Function() MapShows(New Rectangle(343, 293, 15, 15)).Where(Function(c) c.R < 180 AndAlso c.G < 180 AndAlso c.B < 180).Count
+        Dim Diamond = Function() MapShows(Main, New Rectangle(343, 293, 15, 15)).Where(Function(c) c.R < 180 AndAlso c.G < 180 AndAlso c.B < 180).Count
         Assert.Equal(0, Diamond())
         RightClick(Box, New Point(Middle.X - 50, Middle.Y))
         Run(Sub() Editor.AddAirfieldWaypointToolStripMenuItem.PerformClick())

@@ -211,13 +211,11 @@ Public Class MainWindowTests
         Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
         Assert.Equal({True, False}, Plan.LegsList.Select(Function(l) l.NeedsToRefuel))
         Run(Sub() Main.RbViewLegs.Checked = True)
-        Dim Colours = Function(Around As Point)
-                          Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 4, Around.Y - 4, 9, 9))
-                          Return Enumerable.Range(0, 81).Select(Function(I) Shot.GetPixel(I Mod 9, I \ 9)).ToList()
-                      End Function
-        Assert.Contains(Colours(New Point(400, 300)), Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 60)
-        Dim Second = Colours(New Point(750, 325))
-        Assert.DoesNotContain(Second, Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 60)
+        Dim Orange As Predicate(Of Color) = Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 60
+        ' Around a point in the middle of each leg.
+        Assert.Contains(MapShows(Main, New Rectangle(396, 296, 9, 9)), Orange)
+        Dim Second = MapShows(Main, New Rectangle(746, 321, 9, 9))
+        Assert.DoesNotContain(Second, Orange)
         Assert.Contains(Second, Function(c) c.R < 100 AndAlso c.G > 150 AndAlso c.B < 100)
     End Sub
 

@@ -128,17 +128,15 @@ Public Module Ui
                     End Function)
     End Function
 
+    ''' <summary>The colours the screen shows in an area of the map, drawing on top of it included.</summary>
+    Public Function MapShows(Main As frmMainMap, Area As Rectangle) As List(Of Color)
+        Dim Shot = Screenshot(Main.MapPbox, Area)
+        Return Enumerable.Range(0, Area.Width * Area.Height).Select(Function(I) Shot.GetPixel(I Mod Area.Width, I \ Area.Width)).ToList()
+    End Function
+
     ''' <summary>How many red pixels the screen shows on the map within 15 pixels of Around.</summary>
     Public Function RedPixels(Main As frmMainMap, Around As Point) As Integer
-        Dim Shot = Screenshot(Main.MapPbox, New Rectangle(Around.X - 15, Around.Y - 15, 31, 31))
-        Dim Count = 0
-        For X = 0 To 30
-            For Y = 0 To 30
-                Dim C = Shot.GetPixel(X, Y)
-                If C.R > 200 AndAlso C.G < 60 AndAlso C.B < 60 Then Count += 1
-            Next
-        Next
-        Return Count
+        Return MapShows(Main, New Rectangle(Around.X - 15, Around.Y - 15, 31, 31)).Where(Function(C) C.R > 200 AndAlso C.G < 60 AndAlso C.B < 60).Count
     End Function
 
     ''' <summary>Reads a field that the window keeps to itself (its plan, ruler, map lists).</summary>
