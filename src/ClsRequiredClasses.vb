@@ -152,7 +152,7 @@ Public Class ClsRequiredClasses
         JoinUp
         InTransit
         ''' <summary>
-        ''' The timing pass in Omaha skips legs marked NOTASK or InTransit.
+        ''' The timing pass in BuildTaskTimingList skips legs marked NOTASK or InTransit.
         ''' </summary>
         NOTASK
         Unknown
@@ -819,7 +819,7 @@ Public Class ClsRequiredClasses
             End Set
         End Property
 
-        Public Property CottonEyeJoe() As String
+        Public Property DivertAirfieldName() As String
             Get
                 Return NameOfAirfieldImDivertingto
             End Get
@@ -2785,7 +2785,7 @@ Public Class ClsRequiredClasses
             End Set
         End Property
 
-        Public Property THISPLANISLOCKED() As Boolean
+        Public Property ThisPlanIsLocked() As Boolean
             Get
                 Return LOCKPLAN
             End Get
@@ -3300,7 +3300,7 @@ Public Class MissionFlightPlan
 
         End Class
 
-        Public Sub Irene() 'for organising 
+        Public Sub BuildTakeoffTimingList() 'for organising 
 
             'setting up a sort of tower list. Get the address of the highest item in the list and move it
             'down to the 0 slot. Loop until last has a 0. Take all from 1 to end, inspect and so on until the 0,1 layer is done
@@ -3348,7 +3348,7 @@ Public Class MissionFlightPlan
             ZuluRadioTakeoffTimingList = ZuluList
 
         End Sub
-        Public Sub Omaha()
+        Public Sub BuildTaskTimingList()
             ' The list is rebuilt from scratch on every call, so the result depends on the current
             ' legs, TOAs and bingo flags.
             ZuluTaskTimingList = New List(Of ZuluAdvanced)

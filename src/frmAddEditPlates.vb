@@ -16,7 +16,7 @@ Public Class frmAddEditPlates
         ' loaded.
         StartSearchIn = frmMainMap.GetPathToSaveFiles & "\"
         MsgBox("Warning: Plates need to be stored under " & StartSearchIn & "Saved Packages\ in a folder structure of your choosing i.e \Nevada\Plates etc" & vbNewLine & "This is so you can share, The recipient of your Map and or Mission File needs to use the same folder structure for plates")
-        Airfield = frmEditAirfields.GimmeDemAirfieldsAGAIN
+        Airfield = frmEditAirfields.GetSelectedAirfield
         ' Captured once at load so that Save writes back to the same slot in the airfield list.
         WhichAirfieldPlateEdit = frmEditAirfields.WhichAirfieldinList
         If Airfield.AirfieldPlates.Count > 0 Then

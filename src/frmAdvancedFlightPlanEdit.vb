@@ -2,7 +2,7 @@ Imports ShotgunPinboard.ClsRequiredClasses
 
 ''' <summary>
 ''' Edits one AircraftFlightplan taken from frmMainMap. Each change is pushed back with
-''' frmMainMap.SENDIT, and RedoFormContent then refetches the plan and rebuilds every list.
+''' frmMainMap.UpdateAircraftFlightPlan, and RedoFormContent then refetches the plan and rebuilds every list.
 ''' </summary>
 Public Class frmAdvancedFlightPlanEdit
     Private ThisAircraftFP As AircraftFlightplan
@@ -103,11 +103,11 @@ Public Class frmAdvancedFlightPlanEdit
     End Sub
 
     Private Sub btnSaveLegEdit_Click(sender As Object, e As EventArgs) Handles btnSaveLegEdit.Click
-        TrackEditsAndSENDIT(1)
+        TrackEditsAndUpdatePlan(1)
     End Sub
 
     Private Sub BtnSaveWptEdit_Click(sender As Object, e As EventArgs) Handles BtnSaveWptEdit.Click
-        TrackEditsAndSENDIT(2)
+        TrackEditsAndUpdatePlan(2)
     End Sub
 
     ''' <summary>
@@ -116,7 +116,7 @@ Public Class frmAdvancedFlightPlanEdit
     ''' </summary>
     Private Sub RedoFormContent()
         '..first i need to reset the drop boxes because thats where user clicks take place..
-        ThisAircraftFP = frmMainMap.GETAIRCRAFTFP
+        ThisAircraftFP = frmMainMap.GetAircraftFlightPlan
 
         EditLegCbx.Items.Clear()
         EditWptCbx.Items.Clear()
@@ -256,7 +256,7 @@ Public Class frmAdvancedFlightPlanEdit
         cmbMultiCrewRole.Items.Add(ClsRequiredClasses.DriverJob.NoPosition)
 
         ' Task lists are filled in the same order for legs, waypoints and the flight. Positions
-        ' are saved as MyTask (see TrackEditsAndSENDIT and btnSaveFlightPlanData_Click), so
+        ' are saved as MyTask (see TrackEditsAndUpdatePlan and btnSaveFlightPlanData_Click), so
         ' reordering changes which task a saved index means.
         CmbLegTask.Items.Clear()
         CmbLegTask.Items.Add(ClsRequiredClasses.TaskType.TakeOff)
@@ -363,9 +363,9 @@ Public Class frmAdvancedFlightPlanEdit
     ''' <summary>
     ''' what = 1 copies the leg fields and what = 2 copies the waypoint fields. Any other value (3
     ''' is used) writes nothing from the form and only pushes the current plan to the map and
-    ''' reloads. Radio edits call SENDIT with True instead of False.
+    ''' reloads. Radio edits call UpdateAircraftFlightPlan with True instead of False.
     ''' </summary>
-    Public Sub TrackEditsAndSENDIT(ByVal what As Integer)
+    Public Sub TrackEditsAndUpdatePlan(ByVal what As Integer)
         If what.Equals(1) = True Then
             ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).MySavedName = txbLegName.Text
             ThisAircraftFP.LegsList(EditLegCbx.SelectedIndex).Details = txbLegDetails.Text
@@ -405,7 +405,7 @@ Public Class frmAdvancedFlightPlanEdit
             End If
         End If
 
-        frmMainMap.SENDIT(ThisAircraftFP, False)
+        frmMainMap.UpdateAircraftFlightPlan(ThisAircraftFP, False)
         RedoFormContent()
     End Sub
 
@@ -418,7 +418,7 @@ Public Class frmAdvancedFlightPlanEdit
         btnSaveLegEdit.Enabled = True
     End Sub
     Private Sub txbLegName_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbLegName.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(1)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(1)
     End Sub
     Private Sub txbLegDetails_TextChanged(sender As Object, e As EventArgs) Handles txbLegDetails.TextChanged
         btnSaveLegEdit.Enabled = True
@@ -427,43 +427,43 @@ Public Class frmAdvancedFlightPlanEdit
         btnSaveLegEdit.Enabled = True
     End Sub
     Private Sub txbLegPlanSpeed_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbLegPlanSpeed.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(1)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(1)
     End Sub
     Private Sub txbWptName_TextChanged(sender As Object, e As EventArgs) Handles txbWptName.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbWptName_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbWptName.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub txbGPSN_TextChanged(sender As Object, e As EventArgs) Handles txbGPSN.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbGPSN_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbGPSN.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub txbGPSE_TextChanged(sender As Object, e As EventArgs) Handles txbGPSE.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbGPSE_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbGPSE.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub txbGPSS_TextChanged(sender As Object, e As EventArgs) Handles txbGPSS.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbGPSS_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbGPSS.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub txbGPSW_TextChanged(sender As Object, e As EventArgs) Handles txbGPSW.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbGPSW_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbGPSW.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub txbAlt_TextChanged(sender As Object, e As EventArgs) Handles txbAlt.TextChanged
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub txbAlt_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbAlt.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
 
 #End Region
@@ -482,7 +482,7 @@ Public Class frmAdvancedFlightPlanEdit
             ThisAircraftFP.ZuluTime = CInt(txbZuluTime.Text)
         Else : ThisAircraftFP.ZuluTime = 0
         End If
-        TrackEditsAndSENDIT(3)  'This just SENDs to map everything
+        TrackEditsAndUpdatePlan(3)  'This just SENDs to map everything
         RedoFormContent()
     End Sub
 
@@ -500,16 +500,16 @@ Public Class frmAdvancedFlightPlanEdit
         BtnSaveWptEdit.Enabled = True
     End Sub
     Private Sub TxbWptExtraTime_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxbWptExtraTime.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(2)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(2)
     End Sub
     Private Sub TxbLegExtraTime_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxbLegExtraTime.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(1)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(1)
     End Sub
 #End Region
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ThisAircraftFP.ResetAllPlanSpeedsDefaultAircraftCruise()
-        TrackEditsAndSENDIT(3)
+        TrackEditsAndUpdatePlan(3)
         RedoFormContent()
     End Sub
 
@@ -518,11 +518,11 @@ Public Class frmAdvancedFlightPlanEdit
         btnSaveLegEdit.Enabled = True
     End Sub
     Private Sub txbPPM_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txbPPM.KeyPress
-        If e.KeyChar = vbCr Then TrackEditsAndSENDIT(1)
+        If e.KeyChar = vbCr Then TrackEditsAndUpdatePlan(1)
     End Sub
     ''' <summary>
     ''' Runs on the user's click, after the tick has changed. The leg is changed only in
-    ''' ThisAircraftFP. Enabling the save button leaves the push to TrackEditsAndSENDIT.
+    ''' ThisAircraftFP. Enabling the save button leaves the push to TrackEditsAndUpdatePlan.
     ''' </summary>
     Private Sub cbxRefillOnLeg_CheckedChanged(sender As Object, e As EventArgs) Handles cbxRefillOnLeg.Click
         If ThisAircraftFP.HasAircraft = True Then
@@ -571,7 +571,7 @@ Public Class frmAdvancedFlightPlanEdit
                 FlipSwitch = False
             End If
             If FlipSwitch = True Then
-                frmMainMap.SENDIT(ThisAircraftFP, True)
+                frmMainMap.UpdateAircraftFlightPlan(ThisAircraftFP, True)
                 RedoFormContent()
             End If
         End If
@@ -582,7 +582,7 @@ Public Class frmAdvancedFlightPlanEdit
     Private Sub btnDeleteAirRadio_Click(sender As Object, e As EventArgs) Handles btnDeleteAirRadio.Click
         If ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels(cmbRadioFreqList.SelectedIndex) Is ThisAircraftFP.FlightsExternalRadioContactFreqNum Then ThisAircraftFP.FlightsExternalRadioContactFreqNum = Nothing
         ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot.PilotRadioChannels.RemoveAt(cmbRadioFreqList.SelectedIndex)
-        frmMainMap.SENDIT(ThisAircraftFP, True)
+        frmMainMap.UpdateAircraftFlightPlan(ThisAircraftFP, True)
         txbRadioChannel.Text = ""
         TxbRadioFreq.Text = ""
         cmbRadioFreqList.Items.Clear()
@@ -630,7 +630,7 @@ Public Class frmAdvancedFlightPlanEdit
 
     ''' <summary>
     ''' Returns the plan's own list, not a copy. After a reload it belongs to whatever plan
-    ''' GETAIRCRAFTFP returned.
+    ''' GetAircraftFlightPlan returned.
     ''' </summary>
     Public Function GimmeRadio() As List(Of Aircraft)
         Return ThisAircraftFP.AircraftOnFlight
@@ -655,7 +655,7 @@ Public Class frmAdvancedFlightPlanEdit
         If cmbRosterList.SelectedIndex >= 0 Then
             ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).Pilot = Roster(cmbRosterList.SelectedIndex).CloneME()
         End If
-        TrackEditsAndSENDIT(3)
+        TrackEditsAndUpdatePlan(3)
     End Sub
 
     ''' <summary>
@@ -679,17 +679,17 @@ Public Class frmAdvancedFlightPlanEdit
             cmbMultiCrewRole.Text = Roster(cmbUseExisting.SelectedIndex).PilotFormalName
             cmbMultiCrewRole.SelectedIndex = ClsRequiredClasses.DriverJob.Crew
             ThisAircraftFP.AircraftOnFlight(cmbWhatAircraftToEdit.SelectedIndex).MultiCrew.Add(Roster(cmbUseExisting.SelectedIndex).CloneME())
-            TrackEditsAndSENDIT(3)
+            TrackEditsAndUpdatePlan(3)
             RedoFormContent()
         End If
     End Sub
 
     ''' <summary>
-    ''' TrackEditsAndSENDIT reloads, so the new aircraft appears in cmbWhatAircraftToEdit.
+    ''' TrackEditsAndUpdatePlan reloads, so the new aircraft appears in cmbWhatAircraftToEdit.
     ''' </summary>
     Private Sub btnAddAircraft_Click(sender As Object, e As EventArgs) Handles btnAddAircraft.Click
         ThisAircraftFP.AddAnotherAircraftToThisFlight()
-        TrackEditsAndSENDIT(3)
+        TrackEditsAndUpdatePlan(3)
     End Sub
 
     ''' <summary>

@@ -32,8 +32,8 @@ Public Class frmEditAirfields
         EditWaypointpBox.ContextMenuStrip = EditAirfieldRightClickContextMenuStrip
 
         ' Must be assigned before PopulateFormContent, which reads it. Edits made in this form go
-        ' to this list and are pushed to the main map with SENDDemAirfields.
-        AirfieldsOnMap = frmMainMap.GimmeDemAirfieldsYah
+        ' to this list and are pushed to the main map with UpdateAirfieldsOnMap.
+        AirfieldsOnMap = frmMainMap.GetAirfieldsOnMap
         ' Graphics from CreateGraphics draw on the box's surface, not into its Image, so the next
         ' repaint of the box covers them.
         myGraphics = EditWaypointpBox.CreateGraphics
@@ -45,7 +45,7 @@ Public Class frmEditAirfields
     ''' WhichAirfieldPlateEdit if the selection changed after the plates window opened. With nothing
     ''' selected, Item(-1) throws.
     ''' </summary>
-    Function GimmeDemAirfieldsAGAIN() As AirFields
+    Function GetSelectedAirfield() As AirFields
         Return AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex)
 
     End Function
@@ -189,7 +189,7 @@ Public Class frmEditAirfields
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).GPSE = txbAirfieldGPSE.Text
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).GPSS = txbAirfieldGPSS.Text
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).GPSW = txbAirfieldGPSW.Text
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
         Else
             DropDownListTypingError()
         End If
@@ -274,7 +274,7 @@ Public Class frmEditAirfields
                     ' With no side chosen, the runway is stored as Center.
                     AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways.Add(New Runway(CInt(txbRunwayBearing.Text), CInt(txbRunwayBearingOtherend.Text), RunwayOrientation.Center))
                 End If
-                frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+                frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
                 cmbRwyList.Text = ""
                 rePopulateCore()
 
@@ -291,7 +291,7 @@ Public Class frmEditAirfields
             If txbRadioWho.Text <> "" And txbRadioChannel.Text <> "" And TxbRadioFreq.Text <> "" Then
                 ' The channel is stored upper-cased, so "am" is saved as "AM".
                 AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios.Add(New RadioChannels(txbRadioWho.Text, txbRadioChannel.Text.ToUpper, TxbRadioFreq.Text))
-                frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+                frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
                 rePopulateCore()
             Else NothingToSave()
             End If
@@ -403,7 +403,7 @@ Public Class frmEditAirfields
                 AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints(cmbAFWaypointList.SelectedIndex).LatLongEast = txbAwptGPSE.Text
                 AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints(cmbAFWaypointList.SelectedIndex).LatLongSouth = txbAwptGPSS.Text
                 AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints(cmbAFWaypointList.SelectedIndex).LatLongWest = txbAwptGPSW.Text
-                frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+                frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
                 rePopulateCore()
             Else : MsgBox("No Waypoints to save to")
             End If
@@ -421,7 +421,7 @@ Public Class frmEditAirfields
             ' Replaces the whole entry with a new RadioChannels built from the boxes, with the
             ' channel upper-cased as when adding.
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios(cmbRadioFreqList.SelectedIndex) = New RadioChannels(txbRadioWho.Text, txbRadioChannel.Text.ToUpper, TxbRadioFreq.Text)
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
             rePopulateCore()
         End If
     End Sub
@@ -456,7 +456,7 @@ Public Class frmEditAirfields
             ' selected side index is stored as it is.
             If IsNumeric(txbRunwayBearing.Text) And IsNumeric(txbRunwayBearingOtherend.Text) Then
                 AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways(cmbRwyList.SelectedIndex) = New Runway(CInt(txbRunwayBearing.Text), CInt(txbRunwayBearingOtherend.Text), cmbLCR.SelectedIndex)
-                frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+                frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
                 cmbRwyList.Text = ""
                 rePopulateCore()
             Else NothingToSave()
@@ -476,7 +476,7 @@ Public Class frmEditAirfields
             ' RemoveAt shifts later runways down one place, so a retained runway index now points
             ' at the next runway or past the end.
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRunways.RemoveAt(cmbRwyList.SelectedIndex)
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
             rePopulateCore()
         Else
             MismatchCantSaveorDelete()
@@ -486,7 +486,7 @@ Public Class frmEditAirfields
     Private Sub btnDeleteSelectedFrequency_Click(sender As Object, e As EventArgs) Handles btnDeleteSelectedFrequency.Click
         If cmbAirfieldList.SelectedIndex >= 0 And cmbRadioFreqList.SelectedIndex >= 0 Then
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).AllRadios.RemoveAt(cmbRadioFreqList.SelectedIndex)
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
             rePopulateCore()
         Else
             MismatchCantSaveorDelete()
@@ -628,7 +628,7 @@ Public Class frmEditAirfields
     ''' </summary>
     Sub IhaveEditedAnAirfield(edited As AirFields, whichone As Integer)
         AirfieldsOnMap.Item(whichone) = edited
-        frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+        frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
 
 
     End Sub
@@ -637,7 +637,7 @@ Public Class frmEditAirfields
         ' Needs both an airfield and a waypoint selected, as the other deletes do.
         If cmbAirfieldList.SelectedIndex >= 0 And cmbAFWaypointList.SelectedIndex >= 0 Then
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.RemoveAt(cmbAFWaypointList.SelectedIndex)
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
             rePopulateCore()
             rePopulateDependants()
             DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)
@@ -692,7 +692,7 @@ Public Class frmEditAirfields
             dblclick = New Point(xcalc, ycalc) 'THATS THE LOCATION for 'dblclick'!
 
             AirfieldsOnMap.Item(cmbAirfieldList.SelectedIndex).EntryAndExitPoints.Add((New AirFieldWaypoint(dblclick, cmbAirfieldList.SelectedIndex)))
-            frmMainMap.SENDDemAirfields(AirfieldsOnMap)
+            frmMainMap.UpdateAirfieldsOnMap(AirfieldsOnMap)
             rePopulateCore()
             rePopulateDependants()
             DrawAirfieldNoWaypointChanges(cmbAirfieldList.SelectedIndex)

@@ -12,7 +12,7 @@ Public Class frmEditExistingPlan
     ''' Combo items are added in ListOfAllPlans order, so SelectedIndex doubles as the plan index.
     ''' </summary>
     Public Sub redoFormContent()
-        AllMissionflightplans = frmMainMap.GETMissionflightplans()
+        AllMissionflightplans = frmMainMap.GetMissionFlightPlans()
         For i = 0 To AllMissionflightplans.ListOfAllPlans.Count - 1
             cmbFlightPlanList.Items.Add(AllMissionflightplans.ListOfAllPlans(i).PlanName)
         Next

@@ -124,7 +124,7 @@ Partial Public Class frmMainMap
 
     End Sub
 
-    Public Sub WhatDoYouWantMeToDo(e As MouseEventArgs)
+    Public Sub StopDraggingOnRightClick(e As MouseEventArgs)
         If e.Button.Equals(MouseButtons.Left) Then
             'being delt with in the mouse left special funtion.
         Else
@@ -333,9 +333,9 @@ Partial Public Class frmMainMap
         ' skipped only when no map was ever loaded.
         If Not MapOriginalWidth.Equals(0) Then
             ' The last blank map is let go unless the box still shows it.
-            If Not IsNothing(ICANTSEE) AndAlso ICANTSEE IsNot MapPbox.Image Then ICANTSEE.Dispose()
-            ICANTSEE = New System.Drawing.Bitmap(MapOriginalWidth, MapOriginalHeight, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
-            Dim g As Graphics = Graphics.FromImage(ICANTSEE)
+            If Not IsNothing(BlankMapBMP) AndAlso BlankMapBMP IsNot MapPbox.Image Then BlankMapBMP.Dispose()
+            BlankMapBMP = New System.Drawing.Bitmap(MapOriginalWidth, MapOriginalHeight, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
+            Dim g As Graphics = Graphics.FromImage(BlankMapBMP)
             g.Clear(Color.White)
             g.Dispose()
             GC.Collect()
@@ -483,7 +483,7 @@ Partial Public Class frmMainMap
                 ' New Point is given Doubles here, which are converted to Integer by rounding to
                 ' nearest, ties to even, so each zoom can shift an item by up to half a pixel.
                 ThisAircraftFP.WaypointsList(I) = WaypointPreserveDataWithNewPoint(ThisAircraftFP.WaypointsList(I), New Point(ThisAircraftFP.WaypointsList(I).MyPoint.X + (ThisAircraftFP.WaypointsList(I).MyPoint.X * percentdiffX), ThisAircraftFP.WaypointsList(I).MyPoint.Y + (ThisAircraftFP.WaypointsList(I).MyPoint.Y * percentdiffY)))
-                RecalculatALLLegsAfterWaypointMoved()
+                RecalculateAllLegsAfterWaypointMoved()
             Next
         End If
 
@@ -500,7 +500,7 @@ Partial Public Class frmMainMap
             For I = 0 To AllMissionflightplans.ListOfAllPlans.Count - 1
                 For J = 0 To AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Count - 1
                     AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J) = WaypointPreserveDataWithNewPoint(AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J), New Point(AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J).MyPoint.X + (AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J).MyPoint.X * percentdiffX), AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J).MyPoint.Y + (AllMissionflightplans.ListOfAllPlans.Item(I).WaypointsList.Item(J).MyPoint.Y * percentdiffY)))
-                    RecalculatASavedLegsAfterZoom()
+                    RecalculateSavedLegsAfterZoom()
                 Next
             Next
             For I = 0 To AllMissionflightplans.ListOfAllPlans.Count - 1

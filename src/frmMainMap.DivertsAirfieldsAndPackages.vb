@@ -10,42 +10,42 @@ Partial Public Class frmMainMap
     Inherits Form
 
     Private Sub AddDivertToLegToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddDivertToLegToolStripMenuItem.Click
-        DivertToNearAirfeildCollision = DetectAirfieldCollisionsFromDivert(RightMouseDownCord)
-        If DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
+        DivertToNearAirfieldCollision = DetectAirfieldCollisionsFromDivert(RightMouseDownCord)
+        If DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
             If ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).HasDivert.Equals(False) Then
                 ThisAircraftFP.DivertLegsList.Add(CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).SecondWaypoint,
-                                                                     AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).ThisMapItemLocation))
+                                                                     AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).ThisMapItemLocation))
 
             Else
                 ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1) = CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).SecondWaypoint,
-                                                                AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).ThisMapItemLocation)
+                                                                AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).ThisMapItemLocation)
             End If
 
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).HasDivert = True
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg = True
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).AmIADivertLeg = True
-            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).CottonEyeJoe = AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).DetailString
-            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfeildCollision.WhereIsIt
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).DivertAirfieldName = AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).DetailString
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfieldCollision.WhereIsIt
 
 
-        ElseIf DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
+        ElseIf DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
             If ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg.Equals(False) Then
                 ThisAircraftFP.DivertLegsList.Add(CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).SecondWaypoint,
-                                                AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).MyPoint))
+                                                AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfieldCollision.EntryAndExitList).MyPoint))
 
             Else
                 ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1) = CalculateDistanceAndBearing(ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).SecondWaypoint,
-                            AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).MyPoint)
+                            AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfieldCollision.EntryAndExitList).MyPoint)
 
             End If
 
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).HasDivert = True
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg = True
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).AmIADivertLeg = True
-            Dim waypointstring As String = "Waypoint Selected " & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).Name & " " & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).DetailString & vbNewLine & AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).WaypointDetailsOnMap
+            Dim waypointstring As String = "Waypoint Selected " & AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfieldCollision.EntryAndExitList).Name & " " & AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).DetailString & vbNewLine & AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfieldCollision.EntryAndExitList).WaypointDetailsOnMap
 
-            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).CottonEyeJoe = waypointstring
-            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfeildCollision.WhereIsIt
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).DivertAirfieldName = waypointstring
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouGo = DivertToNearAirfieldCollision.WhereIsIt
 
         Else
             If ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg.Equals(False) Then
@@ -61,7 +61,7 @@ Partial Public Class frmMainMap
             ThisAircraftFP.LegsList(ThisAircraftFP.LegsList.Count - 1).OwnsADivertLeg = True
             ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).AmIADivertLeg = True
 
-            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).CottonEyeJoe = "Field/Safe Strip"
+            ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).DivertAirfieldName = "Field/Safe Strip"
         End If
         ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).LegDivertLocation = ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).SecondWaypoint
         ThisAircraftFP.DivertLegsList(ThisAircraftFP.DivertLegsList.Count - 1).WhereDidYouComeFrom = ThisAircraftFP.LegsList.Count - 1  'The last leg entry
@@ -114,7 +114,7 @@ Partial Public Class frmMainMap
     Private Sub cbxMapVisibility_CheckedChanged(sender As Object, e As EventArgs) Handles cbxMapVisibility.CheckedChanged
 
         If cbxMapVisibility.Checked = True Then
-            MapPbox.Image = ICANTSEE
+            MapPbox.Image = BlankMapBMP
             cbxMapVisibility.Text = "Thats better"
         Else
             MapPbox.Image = MapLoadedCopyBMP
@@ -166,14 +166,14 @@ Partial Public Class frmMainMap
         SafelyRefreshMapPbox(True)
 
     End Sub
-    Public Sub AddAirfieldWypointToMap()
+    Public Sub AddAirfieldWaypointToMap()
         If AirfieldsOnMap.Count > 0 Then
             AirfieldsOnMap(AirfieldsOnMap.Count - 1).EntryAndExitPoints.Add(New AirFieldWaypoint(RightMouseDownCord, AirfieldsOnMap.Count - 1))
             SafelyRefreshMapPbox(True)
         End If
     End Sub
     Private Sub AddAirfieldWaypointToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddAirfieldWaypointToolStripMenuItem.Click
-        AddAirfieldWypointToMap()
+        AddAirfieldWaypointToMap()
     End Sub
     Private Sub DeleteLastAirfieldToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteLastAirfieldToolStripMenuItem.Click
         If AirfieldsOnMap.Count > 0 Then
@@ -204,10 +204,10 @@ Partial Public Class frmMainMap
             ZoomOutBtn.Enabled = True
         End If
     End Sub
-    Public Function GimmeDemAirfieldsYah() As List(Of AirFields)
+    Public Function GetAirfieldsOnMap() As List(Of AirFields)
         Return AirfieldsOnMap
     End Function
-    Public Sub SENDDemAirfields(ByVal afp As List(Of AirFields))
+    Public Sub UpdateAirfieldsOnMap(ByVal afp As List(Of AirFields))
         AirfieldsOnMap = afp
         UpdateGUIData()
         SafelyRefreshMapPbox(True)
@@ -221,11 +221,11 @@ Partial Public Class frmMainMap
     End Sub
     Public Sub TakeNewAircraft(ByVal Wing As Boolean, ByVal name As String, ByVal nato As String, ByVal cruise As Integer, ByVal max As Integer, ByVal ceiling As Integer, ByVal weight As Integer, ByVal fuel As Integer, ByVal ppm As Double, ByVal Callsign As String, ByVal crew As CrewinAircraft)
         AllAircraft.Add(New Aircraft(Wing, name, nato, cruise, max, ceiling, weight, fuel, ppm, Callsign, crew))
-        UpdateusableAircraftinAircaftToolStripMenuItem()
+        UpdateUsableAircraftInAircraftMenu()
     End Sub
     Public Sub TakeNewAircraft(ByVal Wing As Boolean, ByVal name As String, ByVal nato As String, ByVal cruise As Integer, ByVal max As Integer, ByVal ceiling As Integer, ByVal weight As Integer, ByVal fuel As Integer, ByVal ppm As Double, ByVal crew As CrewinAircraft)
         AllAircraft.Add(New Aircraft(Wing, name, nato, cruise, max, ceiling, weight, fuel, ppm, crew))
-        UpdateusableAircraftinAircaftToolStripMenuItem()
+        UpdateUsableAircraftInAircraftMenu()
     End Sub
     Public Sub SaveAircraftToDisk(ByVal IncludeAll As Boolean)
         If IncludeAll Then
@@ -419,7 +419,7 @@ Partial Public Class frmMainMap
     Public Function ListOfDivertLegsToEdit()
         Return ThisAircraftFP.DivertLegsList
     End Function
-    Public Function IWantToSaveGimme() As MissionFlightPlan
+    Public Function GetMissionPlanToSave() As MissionFlightPlan
         Dim Pack As New MapPackage
         Dim MasterMissionPlan As MissionFlightPlan = AllMissionflightplans
 
@@ -471,7 +471,7 @@ Partial Public Class frmMainMap
         End If
 
     End Sub
-    Public Sub LoadingingMapPackageToDisk(ByVal AllofitPotter As Boolean)
+    Public Sub LoadingMapPackageFromDisk(ByVal WithPlansAndRoster As Boolean)
         Dim OpenFileDialog1 As New OpenFileDialog
         Dim fs As Stream = Nothing
         Dim bf As New BinaryFormatter
@@ -501,18 +501,18 @@ Partial Public Class frmMainMap
                 ItLoads = False
             End Try
             If ItLoads Then
-                FinalizeLoadOfPlanAndOrMap(AllofitPotter)
+                FinalizeLoadOfPlanAndOrMap(WithPlansAndRoster)
                 Me.Text = DG.Name & " " & OpenFileDialog1.FileName
             End If
         End If
     End Sub
-    Public Sub FinalizeLoadOfPlanAndOrMap(ByVal AllofitPotter)
+    Public Sub FinalizeLoadOfPlanAndOrMap(ByVal WithPlansAndRoster)
         ' Only the full load takes the file's roster; the map-only load keeps the running one.
-        If AllofitPotter Then ListOfAvailablePilots = AllMissionflightplans.PilotRosterAtSave
+        If WithPlansAndRoster Then ListOfAvailablePilots = AllMissionflightplans.PilotRosterAtSave
         If Not IsNothing(AllMissionflightplans.ThisAircraftFP) Then
             ThisAircraftFP = AllMissionflightplans.ThisAircraftFP
         End If
-        If Not AllofitPotter Then
+        If Not WithPlansAndRoster Then
             AllMissionflightplans.ListOfAllPlans = New List(Of AircraftFlightplan)
             AllMissionflightplans.MissionBriefingText = ""
             ThisAircraftFP = New AircraftFlightplan("NewPlan") ' < - purges the last loaded plan.
@@ -533,8 +533,8 @@ Partial Public Class frmMainMap
         myGraphics = MapPbox.CreateGraphics
         PopulateCmbMissionPlanDataSelector()
         If Not MapOriginalWidth.Equals(0) Then
-            ICANTSEE = New Bitmap(MapOriginalWidth, MapOriginalHeight, Imaging.PixelFormat.Format32bppPArgb)
-            Dim Cleaner As Graphics = Drawing.Graphics.FromImage(ICANTSEE)
+            BlankMapBMP = New Bitmap(MapOriginalWidth, MapOriginalHeight, Imaging.PixelFormat.Format32bppPArgb)
+            Dim Cleaner As Graphics = Drawing.Graphics.FromImage(BlankMapBMP)
             Dim cc As Color = Color.White
             Cleaner.Clear(cc)
             Cleaner.Dispose()

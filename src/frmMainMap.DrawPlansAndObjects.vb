@@ -25,7 +25,7 @@ Partial Public Class frmMainMap
                     ' Net placement: the name sits 50 px below the divert end point, and the
                     ' distance and bearing text 20 px below it (50 - 30).
                     mypoint.Y = mypoint.Y + 50
-                    myGraphics.DrawString(AllMissionflightplans.ListOfAllPlans(A).DivertLegsList(B).CottonEyeJoe, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
+                    myGraphics.DrawString(AllMissionflightplans.ListOfAllPlans(A).DivertLegsList(B).DivertAirfieldName, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
 
                     mypoint.Y = mypoint.Y - 30
                     myGraphics.DrawString(AllMissionflightplans.ListOfAllPlans(A).DivertLegsList(B).Distance & "Nm " & AllMissionflightplans.ListOfAllPlans(A).DivertLegsList(B).Bearing & "°", DefaultMapObjectFont, DefaultFlightplanBrush, mypoint)
@@ -49,7 +49,7 @@ Partial Public Class frmMainMap
             myGraphics.DrawLine(DefaultFuelWarnPen, ThisAircraftFP.DivertLegsList(C).FirstWaypoint, ThisAircraftFP.DivertLegsList(C).SecondWaypoint)
 
             mypoint.Y = mypoint.Y + 50
-            myGraphics.DrawString(ThisAircraftFP.DivertLegsList(C).CottonEyeJoe, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
+            myGraphics.DrawString(ThisAircraftFP.DivertLegsList(C).DivertAirfieldName, DefaultMapObjectFont, DefaultEnemyBrush, mypoint)
 
             mypoint.Y = mypoint.Y - 30
             myGraphics.DrawString(ThisAircraftFP.DivertLegsList(C).Distance & "Nm " & ThisAircraftFP.DivertLegsList(C).Bearing & "°", DefaultMapObjectFont, DefaultFlightplanBrush, mypoint)

@@ -110,12 +110,12 @@ Partial Public Class frmMainMap
             If Not isinCreateAirfieldsMode Then
                 ' Outside airfield mode, every move refreshes both collision results, so a right
                 ' click acts on whatever was under the cursor at the last move.
-                TestRetCol = DetectCollisions(MapPbox.PointToClient(Control.MousePosition))
-                RightMouseAirfeildCollision = DetectAirFieldCollisionsOpenPlates(MapPbox.PointToClient(Control.MousePosition))
-            Else    'This is used to show if you right click on an airfeild that if you give the ac a divert command its going to be diverted to that airfeild
-                ' In airfield mode only the divert target is tracked, and TestRetCol keeps its
+                MouseCollision = DetectCollisions(MapPbox.PointToClient(Control.MousePosition))
+                RightMouseAirfieldCollision = DetectAirFieldCollisionsOpenPlates(MapPbox.PointToClient(Control.MousePosition))
+            Else    'This is used to show if you right click on an airfield that if you give the ac a divert command its going to be diverted to that airfield
+                ' In airfield mode only the divert target is tracked, and MouseCollision keeps its
                 ' previous value.
-                DivertToNearAirfeildCollision = DetectAirFieldCollisions(MapPbox.PointToClient(Control.MousePosition))
+                DivertToNearAirfieldCollision = DetectAirFieldCollisions(MapPbox.PointToClient(Control.MousePosition))
             End If
             'Detect the mouse moving with the left mouse button down.
             If IsMouseLeftDragging And e.Button.Equals(MouseButtons.Left) And isinRulerMode Then
@@ -156,12 +156,12 @@ Partial Public Class frmMainMap
 
     End Sub
     ''' <summary>
-    ''' RightMouseAirfeildCollision comes from the last mouse move. WhereIsIt must be a valid index
+    ''' RightMouseAirfieldCollision comes from the last mouse move. WhereIsIt must be a valid index
     ''' into AirfieldsOnMap when this is called.
     ''' </summary>
     Public Function ViewKneeboard() As List(Of String)
         'Returns a list of strings to be used by the KB_Viewer to show details of the Airfield.
-        Return AirfieldsOnMap(RightMouseAirfeildCollision.WhereIsIt).AirfieldPlates
+        Return AirfieldsOnMap(RightMouseAirfieldCollision.WhereIsIt).AirfieldPlates
         'When you move the mouse there was a detected collision event. When the detect collision event has been called it populates a list DetectCollisionItems
         'DetectCollisionItems is a list of "CollisionDetectionItem" CollisionDetectionItem = What type of object collided with mouse, Where is it "An index for the list object, when clicked we know which object it is"
     End Function
@@ -692,8 +692,8 @@ Partial Public Class frmMainMap
         If GRL.MapPOINeedsRepaint Then DrawMapWptOnMap()
         If GRL.MapConNeedsRepaint Then DrawMapConOnMap()
 
-        If GRL.MutlipleFlightPlansNeedRepaint Then DrawMultipleFlightPlansOnMapasLegs(False)
-        If GRL.MutlipleFlightPlansNeedRepaintWithDetails Then DrawMultipleFlightPlansOnMapasLegs(True)
+        If GRL.MultipleFlightPlansNeedRepaint Then DrawMultipleFlightPlansOnMapasLegs(False)
+        If GRL.MultipleFlightPlansNeedRepaintWithDetails Then DrawMultipleFlightPlansOnMapasLegs(True)
         If GRL.LegDivertsNeedRepaint Then DrawEmergencyDiverts()
         If GRL.MultipleWaypointsNeedRepaint Then DrawMultipleWaypointsOnMap(False)
         If GRL.MultipleWaypointsNeedRepaintWithDetails Then DrawMultipleWaypointsOnMap(True)  ''Only draw the Temporary Waypoint while a new waypoint has just been added.

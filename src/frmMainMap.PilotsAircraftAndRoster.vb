@@ -28,7 +28,7 @@ Partial Public Class frmMainMap
             End Try
         End If
     End Sub
-    Public Sub LoadingPilotToDisk()
+    Public Sub LoadingPilotFromDisk()
         Dim LoadingPilotStream As System.IO.Stream = Nothing
         Dim LoadingPilotBF As New BinaryFormatter
         Dim LoadingPilotSDialog As New OpenFileDialog
@@ -103,15 +103,15 @@ Partial Public Class frmMainMap
     End Sub
     Public Sub LoadingAircraftFromDisk(air As ClsRequiredClasses.Aircraft)
         AllAircraft.Add(air)
-        UpdateusableAircraftinAircaftToolStripMenuItem()
+        UpdateUsableAircraftInAircraftMenu()
     End Sub
     Public Sub LoadingAllAircraftFromDisk(allair As ClsRequiredClasses.AircraftPackage)
         AllAircraft = allair.ListOfAllAircraft
-        UpdateusableAircraftinAircaftToolStripMenuItem()
+        UpdateUsableAircraftInAircraftMenu()
     End Sub
 
     Private Sub LoadPilotToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadPilotToolStripMenuItem.Click
-        LoadingPilotToDisk()
+        LoadingPilotFromDisk()
     End Sub
 
     Private Sub LoadCustomAircraftToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadCustomAircraftToolStripMenuItem.Click
@@ -166,12 +166,12 @@ Partial Public Class frmMainMap
     End Sub
 
     Private Sub LoadMapAndDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadMapAndDataToolStripMenuItem.Click
-        LoadingingMapPackageToDisk(True)
+        LoadingMapPackageFromDisk(True)
         UpdateGUIData()
     End Sub
 
     Private Sub LoadOnlyMapAndMapDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadOnlyMapAndMapDataToolStripMenuItem.Click
-        LoadingingMapPackageToDisk(False)
+        LoadingMapPackageFromDisk(False)
         UpdateGUIData()
     End Sub
 

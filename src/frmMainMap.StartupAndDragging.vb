@@ -176,13 +176,13 @@ Partial Public Class frmMainMap
 #Region ""
 
 #End Region
-    Dim Tootlipstringformapbox As String = "Start by loading a map or a saved file" & vbNewLine &
+    Dim TooltipStringForMapbox As String = "Start by loading a map or a saved file" & vbNewLine &
                                            "click the Ruler button to switch to ruler mode" & vbNewLine &
                                            "draw a Ruler line and setting its correct size" & vbNewLine &
                                            "Then click Flight plan Mode and right click to set this ruler as the first Leg" & vbNewLine &
                                            "Right click to add the next waypoints"
 
-    Dim TootlipstringforstartingFP As String = "Right click and select Edit Ruler to adjust the distance according to your Map size"
+    Dim TooltipStringForStartingFP As String = "Right click and select Edit Ruler to adjust the distance according to your Map size"
 #End Region
 
 #Region "               Class Wide Variables needed by this class"
@@ -212,7 +212,7 @@ Partial Public Class frmMainMap
 
 #End Region
 
-#Region "Class Only Besooke Procedures"
+#Region "Class Only Bespoke Procedures"
 
     Private Sub frmMainMap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DG = New clsGlobalDeets
@@ -230,8 +230,8 @@ Partial Public Class frmMainMap
 
         ' Both hit-test results start as NoCollision, so the first mouse press can read WhatItem
         ' before any hit test has run.
-        TestRetCol = New CollisionDetectionItem(CollisionDetectionOptions.NoCollision, 0)
-        DivertToNearAirfeildCollision = New CollisionDetectionItem(CollisionDetectionOptions.NoCollision, 0)
+        MouseCollision = New CollisionDetectionItem(CollisionDetectionOptions.NoCollision, 0)
+        DivertToNearAirfieldCollision = New CollisionDetectionItem(CollisionDetectionOptions.NoCollision, 0)
         Text = DG.Name
         lblMode.Text = "Init"
         ToolTip1.InitialDelay = 0
@@ -250,7 +250,7 @@ Partial Public Class frmMainMap
         AllAircraft = initAircraft()
         AllGroundVehicles = initGroundForces()
         AllAirVehicles = initAirForces()
-        UpdateusableAircraftinAircaftToolStripMenuItem()
+        UpdateUsableAircraftInAircraftMenu()
 
         initGraphics()
 
@@ -348,7 +348,7 @@ Partial Public Class frmMainMap
     End Sub
 
 
-    Public Sub UpdateusableAircraftinAircaftToolStripMenuItem()
+    Public Sub UpdateUsableAircraftInAircraftMenu()
         ' The two fixed items are added back first, so aircraft entries always start at menu index
         ' 2, in AllAircraft order.
         AircaftToolStripMenuItem.DropDownItems.Clear()
@@ -615,11 +615,11 @@ Partial Public Class frmMainMap
 
     Private Sub MapPbox_MouseDown(sender As Object, e As MouseEventArgs) Handles MapPbox.MouseDown
 
-        WhatDoYouWantMeToDo(e)
+        StopDraggingOnRightClick(e)
 
-        ' This reads TestRetCol as it stands after WhatDoYouWantMeToDo has run. An empty spot with
+        ' This reads MouseCollision as it stands after StopDraggingOnRightClick has run. An empty spot with
         ' the left button starts a drag, and in ruler mode also starts a new ruler leg.
-        If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.NoCollision) Then
+        If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.NoCollision) Then
             If e.Button.Equals(MouseButtons.Left) Then
                 IsMouseLeftDragging = True
                 LeftMouseDown = MapPbox.PointToClient(MousePosition)
@@ -636,7 +636,7 @@ Partial Public Class frmMainMap
                 End If
             End If
 
-        ElseIf e.Button.Equals(MouseButtons.Left) And Not TestRetCol.WhatItem.Equals(CollisionDetectionOptions.NoCollision) Then
+        ElseIf e.Button.Equals(MouseButtons.Left) And Not MouseCollision.WhatItem.Equals(CollisionDetectionOptions.NoCollision) Then
             LeftMouseDown = MapPbox.PointToClient(MousePosition)
             IsMouseLeftDragging = True
             DraggingWptPlans = True
@@ -645,9 +645,9 @@ Partial Public Class frmMainMap
 
 
 
-        ' Airfield hits are checked separately from TestRetCol and only in airfields mode, so a
+        ' Airfield hits are checked separately from MouseCollision and only in airfields mode, so a
         ' press can set up both kinds of drag at once.
-        If DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) And isinCreateAirfieldsMode Then
+        If DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) And isinCreateAirfieldsMode Then
             If e.Button.Equals(MouseButtons.Left) Then
                 IsMouseLeftDragging = True
                 DraggingWptPlans = True
@@ -655,7 +655,7 @@ Partial Public Class frmMainMap
             End If
 
         End If
-        If DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) And isinCreateAirfieldsMode Then
+        If DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) And isinCreateAirfieldsMode Then
             If e.Button.Equals(MouseButtons.Left) Then
                 IsMouseLeftDragging = True
                 DraggingWptPlans = True
@@ -666,61 +666,61 @@ Partial Public Class frmMainMap
     End Sub
 
     ''' <summary>
-    ''' Moves whatever TestRetCol or DivertToNearAirfeildCollision currently points at to the mouse.
+    ''' Moves whatever MouseCollision or DivertToNearAirfieldCollision currently points at to the mouse.
     ''' WhereIsIt must still be a valid index into the matching list while the drag lasts. The plan
     ''' is then recalculated and the map redrawn on every call, even if nothing moved.
     ''' </summary>
     Public Sub DraggingItemsOnMap()
         If isinRulerMode Then
-            If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.RulerStart) Then
+            If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.RulerStart) Then
                 ThisRulerLeg.StartPoint = MapPbox.PointToClient(MousePosition)
             End If
-            If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.RulerEnd) Then
+            If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.RulerEnd) Then
                 ThisRulerLeg.EndPoint = MapPbox.PointToClient(MousePosition)
             End If
 
         End If
         If isinFlightPlanMode Then
-            If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.Waypoint) Then
+            If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.Waypoint) Then
                 ' Only the waypoint is moved here, so the legs on either side must be recalculated
                 ' straight after or they keep the old bearing and distance.
-                ThisAircraftFP.WaypointsList(TestRetCol.WhereIsIt).MyPoint = MapPbox.PointToClient(MousePosition)
-                RecalculatALLLegsAfterWaypointMoved() 'This function is used to calculate new bearings and distances when a waypoint has changed location in legs affected
+                ThisAircraftFP.WaypointsList(MouseCollision.WhereIsIt).MyPoint = MapPbox.PointToClient(MousePosition)
+                RecalculateAllLegsAfterWaypointMoved() 'This function is used to calculate new bearings and distances when a waypoint has changed location in legs affected
 
 
             End If
 
         End If
 
-        If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.MapObject) Then
-            MapObjects(TestRetCol.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
+        If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.MapObject) Then
+            MapObjects(MouseCollision.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
 
         End If
         If chbMapRelatedWaypoints.Checked Then
             ' Map waypoints can only be dragged while their checkbox is ticked, even if the hit
             ' test found one.
-            If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.MapWaypoint) Then
-                MapWaypoints(TestRetCol.WhereIsIt).MyPoint = MapPbox.PointToClient(MousePosition)
+            If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.MapWaypoint) Then
+                MapWaypoints(MouseCollision.WhereIsIt).MyPoint = MapPbox.PointToClient(MousePosition)
             End If
         End If
 
         If chbMapConcepts.Checked Then
-            If TestRetCol.WhatItem.Equals(CollisionDetectionOptions.MapConcept) Then
-                MapConcepts(TestRetCol.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
+            If MouseCollision.WhatItem.Equals(CollisionDetectionOptions.MapConcept) Then
+                MapConcepts(MouseCollision.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
             End If
 
         End If
 
-        ' Airfield and airfield waypoint moves depend only on DivertToNearAirfeildCollision, not
+        ' Airfield and airfield waypoint moves depend only on DivertToNearAirfieldCollision, not
         ' on the current mode.
-        If DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
-            AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
+        If DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
+            AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).ThisMapItemLocation = MapPbox.PointToClient(MousePosition)
 
         End If
-        If DivertToNearAirfeildCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
+        If DivertToNearAirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
             ' EntryAndExitList is the index of the entry or exit point within the airfield found
             ' by WhereIsIt.
-            AirfieldsOnMap(DivertToNearAirfeildCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfeildCollision.EntryAndExitList).MyPoint = MapPbox.PointToClient(MousePosition)
+            AirfieldsOnMap(DivertToNearAirfieldCollision.WhereIsIt).EntryAndExitPoints(DivertToNearAirfieldCollision.EntryAndExitList).MyPoint = MapPbox.PointToClient(MousePosition)
 
 
         End If
@@ -735,7 +735,7 @@ Partial Public Class frmMainMap
     ''' With 4 waypoints, legs 0, 1 and 2 are recalculated. LegsList must hold at least
     ''' WaypointsList.Count - 1 entries. An empty waypoint list runs the loop zero times.
     ''' </summary>
-    Public Sub RecalculatALLLegsAfterWaypointMoved()
+    Public Sub RecalculateAllLegsAfterWaypointMoved()
         For LoopwpIndex As Integer = 0 To ThisAircraftFP.WaypointsList.Count - 1
 
             ' This skips the last index, where there is no following waypoint to measure to.
@@ -748,7 +748,7 @@ Partial Public Class frmMainMap
     ''' Every saved plan is recalculated with the same leg-to-waypoint pairing as the current plan,
     ''' so each saved plan needs as many legs as it has waypoints minus one.
     ''' </summary>
-    Public Sub RecalculatASavedLegsAfterZoom()
+    Public Sub RecalculateSavedLegsAfterZoom()
         For loopmissionindex As Integer = 0 To AllMissionflightplans.ListOfAllPlans.Count - 1
 
             For LoopwpIndex As Integer = 0 To AllMissionflightplans.ListOfAllPlans(loopmissionindex).WaypointsList.Count - 1

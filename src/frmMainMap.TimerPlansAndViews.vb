@@ -174,9 +174,9 @@ Partial Public Class frmMainMap
                 ' The held plan is restored only after the edited one is written back, so it
                 ' replaces the empty plan created just above.
                 If IsNothing(AircraftFPOnHold) = False Then
-                    If AircraftFPOnHold.THISPLANISLOCKED = True Then
+                    If AircraftFPOnHold.ThisPlanIsLocked = True Then
                         ThisAircraftFP = AircraftFPOnHold
-                        ThisAircraftFP.THISPLANISLOCKED = False
+                        ThisAircraftFP.ThisPlanIsLocked = False
                     End If
                 End If
 
@@ -343,7 +343,7 @@ Partial Public Class frmMainMap
         End If
     End Sub
 
-    Public Function GETAIRCRAFTFP() As AircraftFlightplan
+    Public Function GetAircraftFlightPlan() As AircraftFlightplan
 
         Return ThisAircraftFP
     End Function
@@ -352,7 +352,7 @@ Partial Public Class frmMainMap
     ''' Expects at least one waypoint, because the last waypoint is read directly. The collision
     ''' checks run even when NoCalcNeeded is True; only the recalculation and redraw are skipped.
     ''' </summary>
-    Public Sub SENDIT(afp As AircraftFlightplan, NoCalcNeeded As Boolean)
+    Public Sub UpdateAircraftFlightPlan(afp As AircraftFlightplan, NoCalcNeeded As Boolean)
         ThisAircraftFP = afp
         'do we need to do calcs on this updated data?  theoretically not but it wont hurt anything most likely.
         DetectAirfieldCollisionsFromDivert(ThisAircraftFP.WaypointsList(ThisAircraftFP.WaypointsList.Count - 1).MyPoint)
@@ -417,8 +417,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.WaypointsNeedRepaint = False
         End If
@@ -434,8 +434,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.FlightPlanNeedsRepaint = False
         End If
@@ -450,8 +450,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = True
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.FlightPlanNeedsRepaintWithDetails = False
         End If
@@ -467,8 +467,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.WaypointsNeedRepaintWithDetails = False
         End If
@@ -485,10 +485,10 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = True
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = True
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
-            GRL.MutlipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaint = False
             GRL.FlightPlanNeedsRepaint = False
         End If
         SafelyRefreshMapPbox(True)
@@ -502,10 +502,10 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = True
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = True
         Else
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
             GRL.FlightPlanNeedsRepaint = False
         End If
         SafelyRefreshMapPbox(True)
@@ -519,8 +519,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = True
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.WaypointsNeedRepaint = False
@@ -536,8 +536,8 @@ Partial Public Class frmMainMap
             GRL.FlightPlanNeedsRepaintWithDetails = False
             GRL.MultipleWaypointsNeedRepaint = False
             GRL.MultipleWaypointsNeedRepaintWithDetails = True
-            GRL.MutlipleFlightPlansNeedRepaint = False
-            GRL.MutlipleFlightPlansNeedRepaintWithDetails = False
+            GRL.MultipleFlightPlansNeedRepaint = False
+            GRL.MultipleFlightPlansNeedRepaintWithDetails = False
         Else
             GRL.MultipleWaypointsNeedRepaintWithDetails = False
             GRL.WaypointsNeedRepaint = False
@@ -612,7 +612,7 @@ Partial Public Class frmMainMap
         End If
     End Sub
 
-    Public Function GETMissionflightplans() As MissionFlightPlan
+    Public Function GetMissionFlightPlans() As MissionFlightPlan
         Return AllMissionflightplans
     End Function
     ''' <summary>
@@ -624,7 +624,7 @@ Partial Public Class frmMainMap
 
         If Holdplan = True Then
             AircraftFPOnHold = ThisAircraftFP
-            AircraftFPOnHold.THISPLANISLOCKED = True
+            AircraftFPOnHold.ThisPlanIsLocked = True
         End If
 
         LockButtonsWhileEditing(True)

@@ -119,7 +119,7 @@ Partial Public Class frmMainMap
                 MpO = value
             End Set
         End Property
-        Public Property MutlipleFlightPlansNeedRepaint() As Boolean
+        Public Property MultipleFlightPlansNeedRepaint() As Boolean
             Get
                 Return MultiFp
             End Get
@@ -127,7 +127,7 @@ Partial Public Class frmMainMap
                 MultiFp = value
             End Set
         End Property
-        Public Property MutlipleFlightPlansNeedRepaintWithDetails() As Boolean
+        Public Property MultipleFlightPlansNeedRepaintWithDetails() As Boolean
             Get
                 Return MultiFpD
             End Get

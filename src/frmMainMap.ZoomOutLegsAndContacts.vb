@@ -48,7 +48,7 @@ Partial Public Class frmMainMap
                          New Point(CInt(ThisAircraftFP.WaypointsList(LegCtr).MyPoint.X - ThisAircraftFP.WaypointsList(LegCtr).MyPoint.X * ReducedByX), CInt(ThisAircraftFP.WaypointsList(LegCtr).MyPoint.Y - ThisAircraftFP.WaypointsList(LegCtr).MyPoint.Y * ReducedByY)))
                 ' Leg distances and bearings come from waypoint pixels, so they are rebuilt once
                 ' the waypoints have moved.
-                RecalculatALLLegsAfterWaypointMoved()
+                RecalculateAllLegsAfterWaypointMoved()
             Next
         End If
         ' Divert locations are kept on the legs, not as waypoints, so they need their own pass.
@@ -75,7 +75,7 @@ Partial Public Class frmMainMap
                     AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr) = WaypointPreserveDataWithNewPoint(AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr),
                          New Point(CInt(AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr).MyPoint.X - AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr).MyPoint.X * ReducedByX), CInt(AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr).MyPoint.Y - AllMissionflightplans.ListOfAllPlans(AcftCtr).WaypointsList(LegCtr).MyPoint.Y * ReducedByY)))
 
-                    RecalculatASavedLegsAfterZoom()
+                    RecalculateSavedLegsAfterZoom()
 
                 Next
             Next

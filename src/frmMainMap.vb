@@ -83,7 +83,7 @@ Partial Public Class frmMainMap
     '****************************************    Original map and copy of map   ******************************************************
 
     Dim MapLoadedCopyBMP As Bitmap
-    Dim ICANTSEE As Bitmap
+    Dim BlankMapBMP As Bitmap
 
     '***************************************    Timer    **********************************************************
     Dim TimerSpeed As Integer
@@ -114,9 +114,9 @@ Partial Public Class frmMainMap
     Dim ThisFlightLeg As ClsRequiredClasses.FlightLeg
     Dim Waypoints As List(Of ClsRequiredClasses.Waypoint)
 
-    Dim TestRetCol As CollisionDetectionItem
-    Dim DivertToNearAirfeildCollision As CollisionDetectionItem
-    Dim RightMouseAirfeildCollision As CollisionDetectionItem
+    Dim MouseCollision As CollisionDetectionItem
+    Dim DivertToNearAirfieldCollision As CollisionDetectionItem
+    Dim RightMouseAirfieldCollision As CollisionDetectionItem
     Dim DetectColPlan As Boolean
     Dim DetectColAirfield As Boolean
 

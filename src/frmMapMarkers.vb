@@ -6,7 +6,7 @@ Public Class frmMapMarkers
     Private Sub frmMapMarkers_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The deletions below act on the plan and divert list obtained here.
-        WhatToSaveinpackage = frmMainMap.IWantToSaveGimme()
+        WhatToSaveinpackage = frmMainMap.GetMissionPlanToSave()
         DivertList = frmMainMap.ListOfDivertLegsToEdit()
 
         refreshData()
@@ -48,7 +48,7 @@ Public Class frmMapMarkers
             For i = 0 To DivertList.Count - 1
                 ' Diverts come from DivertList, not the flight plan, shown as origin plus "Landing
                 ' at" and the second field.
-                chbDiverts.Items.Add(DivertList.Item(i).WhereDidYouComeFrom & " Landing at " & DivertList.Item(i).CottonEyeJoe)
+                chbDiverts.Items.Add(DivertList.Item(i).WhereDidYouComeFrom & " Landing at " & DivertList.Item(i).DivertAirfieldName)
             Next
         End If
     End Sub

@@ -10,7 +10,7 @@ Public Class frmOverviewOfData
     Private Sub frmOverviewOfData_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The package is taken once, at load. Every later handler works on this same object, so
         ' Save Brief and Save Map and Plan act on what was loaded here.
-        WhatToSaveinpackage = frmMainMap.IWantToSaveGimme()
+        WhatToSaveinpackage = frmMainMap.GetMissionPlanToSave()
         txbBrief.Text = WhatToSaveinpackage.MissionBriefingText
         ' The check boxes are disabled in the designer, so they only display state. They are set
         ' to True and never cleared, because this runs once per form instance.
@@ -25,8 +25,8 @@ Public Class frmOverviewOfData
         ' Shows the count after YES, e.g. three stored plans gives "Stored Flight Plans: YES 3".
         If WhatToSaveinpackage.ListOfAllPlans.Count > 0 Then lblMultiPass.Text = "Stored Flight Plans: YES " & WhatToSaveinpackage.ListOfAllPlans.Count
 
-        WhatToSaveinpackage.Irene()
-        WhatToSaveinpackage.Omaha()
+        WhatToSaveinpackage.BuildTakeoffTimingList()
+        WhatToSaveinpackage.BuildTaskTimingList()
     End Sub
 
     Private Sub btnSaveBrief_Click(sender As Object, e As EventArgs) Handles btnSaveBrief.Click

@@ -15,7 +15,7 @@ Public Class AdvancedPlanTests
         Run(Sub() Main.AdvancedFlightPlanDetailsToolStripMenuItem.PerformClick())
         Pump()
         Editor = OnUi(Function() Forms.frmAdvancedFlightPlanEdit)
-        Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        Plan = OnUi(Function() Main.GetAircraftFlightPlan())
     End Sub
 
     Private Sub Tick(Box As CheckBox)

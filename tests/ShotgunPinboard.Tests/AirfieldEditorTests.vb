@@ -19,7 +19,7 @@ Public Class AirfieldEditorTests
     End Sub
 
     Private Function Field() As AirFields
-        Return Main.GimmeDemAirfieldsYah()(0)
+        Return Main.GetAirfieldsOnMap()(0)
     End Function
 
     <Fact>

@@ -9,8 +9,8 @@ Public Class OverviewTests
             RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))
         Next
         Run(Sub()
-                Setup(Main.GETAIRCRAFTFP())
-                Main.SENDIT(Main.GETAIRCRAFTFP(), False)
+                Setup(Main.GetAircraftFlightPlan())
+                Main.UpdateAircraftFlightPlan(Main.GetAircraftFlightPlan(), False)
                 Main.FinalizeBtn.PerformClick()
             End Sub)
     End Sub
@@ -70,12 +70,12 @@ Public Class OverviewTests
                 Forms.frmOverviewOfData.btnSaveBrief.PerformClick()
                 Forms.frmOverviewOfData.btnSaveMapandPlan.PerformClick()
             End Sub)
-        Assert.Equal("Push at dawn", OnUi(Function() Main.GETMissionflightplans().MissionBriefingText))
+        Assert.Equal("Push at dawn", OnUi(Function() Main.GetMissionFlightPlans().MissionBriefingText))
         Assert.True(IO.File.Exists(File))
         Main = NewMainWindow()
         FilesToChoose.Enqueue(File)
         Run(Sub() Main.LoadMapAndDataToolStripMenuItem.PerformClick())
-        Dim Loaded = OnUi(Function() Main.GETMissionflightplans())
+        Dim Loaded = OnUi(Function() Main.GetMissionFlightPlans())
         Assert.Equal("Push at dawn", Loaded.MissionBriefingText)
         Assert.Equal({"Colt", "Dodge", "Uzi"}, Loaded.ListOfAllPlans.Select(Function(p) p.PlanName))
     End Sub

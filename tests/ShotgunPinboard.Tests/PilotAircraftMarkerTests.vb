@@ -100,7 +100,7 @@ Public Class PilotAircraftMarkerTests
                     Pick.Item2.PerformClick()
                 Next
             End Sub)
-        Dim Plan = OnUi(Function() Main.GETAIRCRAFTFP())
+        Dim Plan = OnUi(Function() Main.GetAircraftFlightPlan())
         Assert.Empty(CType(Peek(Main, "MapObjects"), List(Of MapObject)))
         Assert.Empty(CType(Peek(Main, "MapConcepts"), List(Of MapConcept)))
         Assert.Empty(CType(Peek(Main, "MapWaypoints"), List(Of MapWaypoint)))

@@ -51,7 +51,7 @@ Public Class StartTests
         RightClick(Box, New Point(Middle.X + 60, Middle.Y + 40))
         Run(Sub() Editor.AddAirfieldWaypointToolStripMenuItem.PerformClick())
         Run(Sub()
-                Dim Waypoint = Main.GimmeDemAirfieldsYah()(0).EntryAndExitPoints(0)
+                Dim Waypoint = Main.GetAirfieldsOnMap()(0).EntryAndExitPoints(0)
                 Assert.Equal(New Point(460, 340), Waypoint.MyPoint)
                 Assert.Equal(1, Editor.cmbAFWaypointList.Items.Count)
                 Dim Preview As Bitmap = Box.Image
