@@ -1,10 +1,4 @@
 Option Explicit On
-Imports System.Security
-Imports System.Net.NetworkInformation
-Imports System.Runtime.Serialization.Formatters.Binary
-Imports System.Drawing
-Imports System.Drawing.Drawing2D
-Imports System.Collections.Generic
 Imports ShotgunPinboard.ClsRequiredClasses
 
 

@@ -1,11 +1,7 @@
 Imports System.IO
-Imports System.IO.Ports
 Imports System.Math
 Imports ShotgunPinboard.ClsRequiredClasses
-Imports System.Drawing.Bitmap
 Imports System.Runtime.Serialization.Formatters.Binary
-Imports System
-Imports System.Threading.SynchronizationContext
 Partial Public Class frmMainMap
     Inherits Form
 

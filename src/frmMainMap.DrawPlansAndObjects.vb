@@ -1,4 +1,3 @@
-Imports System.IO.Ports
 Imports System.Math
 
 Partial Public Class frmMainMap

@@ -1,6 +1,4 @@
 Imports ShotgunPinboard.ClsRequiredClasses
-Imports ShotgunPinboard.ClsRequiredClasses.AssignedPilot
-Imports System.Drawing.FontStyle
 Partial Public Class frmMainMap
     Inherits Form
 

@@ -1,5 +1,4 @@
 Imports System.Math
-Imports ShotgunPinboard.frmMainMap
 Imports ShotgunPinboard.ClsRequiredClasses
 Imports System.ComponentModel
 

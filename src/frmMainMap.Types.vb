@@ -1,4 +1,3 @@
-Imports System.Xml.Serialization
 
 Partial Public Class frmMainMap
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,6 @@
 Option Explicit On
 Option Strict On
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Imports System.Math
-Imports System.Security
 Imports ShotgunPinboard.ClsRequiredClasses
 
 
