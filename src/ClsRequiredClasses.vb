@@ -1874,12 +1874,12 @@ Public Class ClsRequiredClasses
 
         Public Function MeasureDrawnPathInPixels(LegIn As Leg) As Double
             'measures the pixel distance between the start and end of the leg
-            Dim lEPT As Point = LegIn.EndPoint
+            Dim LEnd As Point = LegIn.EndPoint
             Dim LStart As Point = LegIn.StartPoint
 
             'Get difference from end at 1 and end at 2
-            Dim Diff1 As Double = lEPT.X - LStart.X
-            Dim Diff2 As Double = lEPT.Y - LStart.Y
+            Dim Diff1 As Double = LEnd.X - LStart.X
+            Dim Diff2 As Double = LEnd.Y - LStart.Y
 
             Diff1 = Diff1 * Diff1
             Diff2 = Diff2 * Diff2
@@ -1895,43 +1895,43 @@ Public Class ClsRequiredClasses
             ' Screen Y grows downward, and adding 90 turns the angle so that straight up on the
             ' map is 0. For example, end above start gives 0, right gives 90, down gives 180 and
             ' left gives 270.
-            Dim me2 As Double = Math.Atan2((LegIn.EndPoint.Y - LegIn.StartPoint.Y),
+            Dim BearingDegrees As Double = Math.Atan2((LegIn.EndPoint.Y - LegIn.StartPoint.Y),
                                                  (LegIn.EndPoint.X - LegIn.StartPoint.X)) * 180 / Math.PI
-            'me2 is in degrees from start point to end point
-            me2 += 90
-            If me2 < 0 Then
-                me2 = me2 + 360
+            'BearingDegrees is in degrees from start point to end point
+            BearingDegrees += 90
+            If BearingDegrees < 0 Then
+                BearingDegrees = BearingDegrees + 360
             End If
 
 
             ' Rounded to whole degrees with Math.Round's default rounding, which rounds halves to
             ' even.
-            Return Math.Round(me2, 0)
+            Return Math.Round(BearingDegrees, 0)
         End Function
 
         Public Function CalculateBearingofPath(p1 As Point, p2 As Point) As Double
-            'me2 bearing from start to end is in degrees
-            Dim me2 As Double = Math.Atan2((p2.Y - p1.Y),
+            'BearingDegrees bearing from start to end is in degrees
+            Dim BearingDegrees As Double = Math.Atan2((p2.Y - p1.Y),
                                                  (p2.X - p1.X)) * 180 / Math.PI
 
             ' Same rule as the Leg overload: 0 is up the image, and the angle grows clockwise.
-            me2 += 90
-            If me2 < 0 Then
-                me2 = me2 + 360
+            BearingDegrees += 90
+            If BearingDegrees < 0 Then
+                BearingDegrees = BearingDegrees + 360
             End If
 
 
-            Return Math.Round(me2, 0)
+            Return Math.Round(BearingDegrees, 0)
         End Function
 
         Public Function MeasureDrawnPathInPixels(p1 As Point, p2 As Point) As Double
             'measures the pixel distance between the two points
-            Dim lEPT As Point = p2
+            Dim LEnd As Point = p2
             Dim LStart As Point = p1
 
             'Get difference from end at 1 and end at 2
-            Dim Diff1 As Double = lEPT.X - LStart.X
-            Dim Diff2 As Double = lEPT.Y - LStart.Y
+            Dim Diff1 As Double = LEnd.X - LStart.X
+            Dim Diff2 As Double = LEnd.Y - LStart.Y
 
             Diff1 = Diff1 * Diff1
             Diff2 = Diff2 * Diff2

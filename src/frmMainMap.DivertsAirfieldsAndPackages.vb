@@ -304,13 +304,13 @@ Partial Public Class frmMainMap
     End Sub
     Private Sub FriendlyTankerToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles FriendlyTankerToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While
@@ -320,13 +320,13 @@ Partial Public Class frmMainMap
     End Sub
     Private Sub EnemyTankerToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyTankerToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While
@@ -337,13 +337,13 @@ Partial Public Class frmMainMap
 
     Private Sub FriendlyRadarToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles FriendlyRadarToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While
@@ -354,13 +354,13 @@ Partial Public Class frmMainMap
 
     Private Sub EnemyRadarToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyRadarToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While
@@ -371,13 +371,13 @@ Partial Public Class frmMainMap
 
     Private Sub FriendlyHeliToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles FriendlyHeliToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While
@@ -388,13 +388,13 @@ Partial Public Class frmMainMap
 
     Private Sub EnemyHeliToolStripMenuItem_DropDownItemClicked(sender As Object, e As EventArgs) Handles EnemyHeliToolStripMenuItem.DropDownItemClicked
         Dim ts As ToolStripItemClickedEventArgs = e
-        Dim IT As Boolean = True
+        Dim Searching As Boolean = True
         Dim i As Integer = 0
-        While IT And i <= AllAirVehicles.Count - 1
+        While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
                 Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
                 MapObjects.Add(ThisNewObject)
-                IT = False
+                Searching = False
             End If
             i += 1
         End While

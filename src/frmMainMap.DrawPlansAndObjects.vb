@@ -172,7 +172,7 @@ Partial Public Class frmMainMap
     End Sub
 
     Public Sub DrawMultipleWaypointsOnMap(WithDetails As Boolean)
-        Dim MyFristBorder As Point
+        Dim MyFirstBorder As Point
         Dim MySecondBorder As Point
         Dim MyThirdBorder As Point
         Dim MyFourthBorder As Point
@@ -210,11 +210,11 @@ Partial Public Class frmMainMap
                 ' Adds back the 20 px taken off the label point, so the diamond is centred on the
                 ' waypoint itself. Example: waypoint (100,200) gives corners (100,195), (105,200),
                 ' (100,205), (95,200).
-                MyFristBorder.X = MyWaypointCenterLabel.X + 20
-                MyFristBorder.Y = MyWaypointCenterLabel.Y - 5
+                MyFirstBorder.X = MyWaypointCenterLabel.X + 20
+                MyFirstBorder.Y = MyWaypointCenterLabel.Y - 5
 
-                MySecondBorder.X = MyFristBorder.X + 5
-                MySecondBorder.Y = MyFristBorder.Y + 5
+                MySecondBorder.X = MyFirstBorder.X + 5
+                MySecondBorder.Y = MyFirstBorder.Y + 5
 
                 MyThirdBorder.X = MySecondBorder.X - 5
                 MyThirdBorder.Y = MySecondBorder.Y + 5
@@ -222,15 +222,15 @@ Partial Public Class frmMainMap
                 MyFourthBorder.X = MyThirdBorder.X - 5
                 MyFourthBorder.Y = MyThirdBorder.Y - 5
 
-                myGraphics.DrawLine(DefaultOutlinePen, MyFristBorder, MySecondBorder)
+                myGraphics.DrawLine(DefaultOutlinePen, MyFirstBorder, MySecondBorder)
                 myGraphics.DrawLine(DefaultOutlinePen, MySecondBorder, MyThirdBorder)
                 myGraphics.DrawLine(DefaultOutlinePen, MyThirdBorder, MyFourthBorder)
-                myGraphics.DrawLine(DefaultOutlinePen, MyFourthBorder, MyFristBorder)
+                myGraphics.DrawLine(DefaultOutlinePen, MyFourthBorder, MyFirstBorder)
 
-                myGraphics.DrawLine(SavedWaypointPen, MyFristBorder, MySecondBorder)
+                myGraphics.DrawLine(SavedWaypointPen, MyFirstBorder, MySecondBorder)
                 myGraphics.DrawLine(SavedWaypointPen, MySecondBorder, MyThirdBorder)
                 myGraphics.DrawLine(SavedWaypointPen, MyThirdBorder, MyFourthBorder)
-                myGraphics.DrawLine(SavedWaypointPen, MyFourthBorder, MyFristBorder)
+                myGraphics.DrawLine(SavedWaypointPen, MyFourthBorder, MyFirstBorder)
 
             Next
         Next

@@ -170,7 +170,7 @@ Partial Public Class frmMainMap
         ' <br>Overload method from previous, allowing the ability to add the same waypoint twice.</br>
         ' </summary>
         ' <remarks>From the context menu and on the toolbar</remarks>
-        Dim TestRetColDivert As CollisionDetectionItem = DetectAirfieldCollisionsFromDivert(RightMouseDownCord)
+        Dim AirfieldCollision As CollisionDetectionItem = DetectAirfieldCollisionsFromDivert(RightMouseDownCord)
 
         ' A last point of (-1, -1) means nothing has been added yet. The first waypoint becomes a
         ' TakeOff named "Init", and no leg is created for it.
@@ -182,17 +182,17 @@ Partial Public Class frmMainMap
             ThisLeg.What2LegsDoIAppearIn = New Point(0, 0)
             ThisLeg.MyTask = ClsRequiredClasses.TaskType.TakeOff
             ThisAircraftFP.WaypointsList.Add(ThisLeg)
-            If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
-                ThisAircraftFP.WaypointsList(0).TakeOffFrom = TestRetColDivert.WhereIsIt
+            If AirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
+                ThisAircraftFP.WaypointsList(0).TakeOffFrom = AirfieldCollision.WhereIsIt
                 ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = True
                 ThisAircraftFP.WaypointsList(0).IAmTakingOffFromWpt = False
 
             End If
 
-            If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
+            If AirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
 
-                ThisAircraftFP.WaypointsList(0).TakeOffFrom = TestRetColDivert.WhereIsIt
-                ThisAircraftFP.WaypointsList(0).TakeOffFromWPT = TestRetColDivert.EntryAndExitList
+                ThisAircraftFP.WaypointsList(0).TakeOffFrom = AirfieldCollision.WhereIsIt
+                ThisAircraftFP.WaypointsList(0).TakeOffFromWPT = AirfieldCollision.EntryAndExitList
                 ThisAircraftFP.WaypointsList(0).AmITakingOffFromAirfield = True
 
                 ThisAircraftFP.WaypointsList(0).IAmTakingOffFromWpt = True
@@ -235,17 +235,17 @@ Partial Public Class frmMainMap
         ThisAircraftFP.LegsList.Add(ThisLeg)
         ' The collision test runs at the new waypoint's own point, after it has been added to the
         ' list.
-        Dim TestRetColDivert As CollisionDetectionItem = DetectAirfieldCollisionsFromDivert(WptToAdd.MyPoint)
-        If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
-            WptToAdd.TakeOffFrom = TestRetColDivert.WhereIsIt
+        Dim AirfieldCollision As CollisionDetectionItem = DetectAirfieldCollisionsFromDivert(WptToAdd.MyPoint)
+        If AirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.Airfield) Then
+            WptToAdd.TakeOffFrom = AirfieldCollision.WhereIsIt
             WptToAdd.AmITakingOffFromAirfield = True
             WptToAdd.IAmTakingOffFromWpt = False
         End If
 
-        If TestRetColDivert.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
+        If AirfieldCollision.WhatItem.Equals(CollisionDetectionOptions.AirfieldWpt) Then
 
-            WptToAdd.TakeOffFrom = TestRetColDivert.WhereIsIt
-            WptToAdd.TakeOffFromWPT = TestRetColDivert.EntryAndExitList
+            WptToAdd.TakeOffFrom = AirfieldCollision.WhereIsIt
+            WptToAdd.TakeOffFromWPT = AirfieldCollision.EntryAndExitList
             WptToAdd.AmITakingOffFromAirfield = True
             WptToAdd.IAmTakingOffFromWpt = True
         End If

@@ -147,16 +147,16 @@ Partial Public Class frmMainMap
     End Sub
 
     Private Sub SaveOnlyMapAndDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveOnlyMapAndDataToolStripMenuItem.Click
-        Dim MPTB As New ClsRequiredClasses.MapPackage
+        Dim Pack As New ClsRequiredClasses.MapPackage
         Dim MFP As New ClsRequiredClasses.MissionFlightPlan
-        MPTB.AirfieldsList = AirfieldsOnMap
-        MPTB.MapsSetRuler = CurrentRuler
-        MPTB.MapinPackage = MapLoadedCopyBMP
-        MPTB.TheMapsOriginalX = MapOriginalWidth
-        MPTB.TheMapsOriginalY = MapOriginalHeight
-        MPTB.TheMapsSavedX = MapPbox.Width
-        MPTB.TheMapsSavedY = MapPbox.Height
-        MFP.MapPackageIncluded = MPTB
+        Pack.AirfieldsList = AirfieldsOnMap
+        Pack.MapsSetRuler = CurrentRuler
+        Pack.MapinPackage = MapLoadedCopyBMP
+        Pack.TheMapsOriginalX = MapOriginalWidth
+        Pack.TheMapsOriginalY = MapOriginalHeight
+        Pack.TheMapsSavedX = MapPbox.Width
+        Pack.TheMapsSavedY = MapPbox.Height
+        MFP.MapPackageIncluded = Pack
         MFP.ListOfMapObjects = MapObjects
         MFP.ListOfMapConcepts = MapConcepts
         MFP.ListOfMapWaypoints = MapWaypoints

@@ -552,8 +552,8 @@ Partial Public Class frmMainMap
             If AllAirVehicles(XX).AircraftName = "Fixed Wing" Then
                 ' The value 5 here and 6 in the enemy handler is the only difference between the
                 ' two menu actions.
-                Dim chick As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 5)
-                MapObjects.Add(chick)
+                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 5)
+                MapObjects.Add(ThisNewObject)
                 NotYetDone = False
             End If
             XX = XX + 1
@@ -568,8 +568,8 @@ Partial Public Class frmMainMap
         Dim XX As Integer = 0
         While NotYetDone = True And XX <= AllAirVehicles.Count - 1       'drops the static FW onto the map and locks the AC into the AC so we can call it later
             If AllAirVehicles(XX).AircraftName = "Fixed Wing" Then
-                Dim chick As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 6)
-                MapObjects.Add(chick)
+                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 6)
+                MapObjects.Add(ThisNewObject)
                 NotYetDone = False
             End If
             XX = XX + 1

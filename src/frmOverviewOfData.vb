@@ -83,39 +83,39 @@ Public Class frmOverviewOfData
             If WhatToSaveinpackage.ZuluTimeTaskList(N).TaskOnLegOrWpt.Equals("Task On Wpt") Then
                 ' Reset for every task, so at most one of the take-off, land and rearm cases below
                 ' writes a line for this entry.
-                Dim CaseFoundJummy As Boolean = False
+                Dim LineWritten As Boolean = False
                 ' The waypoint variant is tested before the plain airfield variant. If both flags
                 ' are set, the line naming the entry or exit point wins.
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.TakeOff) And WhatToSaveinpackage.ZuluTimeTaskList(N).TakingOffAirfieldWaypoint And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.TakeOff) And WhatToSaveinpackage.ZuluTimeTaskList(N).TakingOffAirfieldWaypoint And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Departing From " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " Exiting from " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).EntryAndExitPoints(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfWaypoint).Name & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.TakeOff) And WhatToSaveinpackage.ZuluTimeTaskList(N).TakingOffAirfield And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.TakeOff) And WhatToSaveinpackage.ZuluTimeTaskList(N).TakingOffAirfield And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Departing From " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.Land) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfieldWaypoint And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.Land) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfieldWaypoint And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Landing at " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " Via " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).EntryAndExitPoints(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfWaypoint).Name & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.Land) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfield And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.Land) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfield And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Landing at " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.RearmAndOrRefuel) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfieldWaypoint And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.RearmAndOrRefuel) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfieldWaypoint And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Rearm / Refuel at " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " Via " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).EntryAndExitPoints(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfWaypoint).Name & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & " Alotted Task minutes " & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).WaypointsList(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInTask).ExtraTaskTimeMin & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.RearmAndOrRefuel) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfield And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.RearmAndOrRefuel) And WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfield And LineWritten = False Then
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " Rearm / Refuel at " & WhatToSaveinpackage.ListOfAirfields(WhatToSaveinpackage.ZuluTimeTaskList(N).AddressOfAirfield).AirfieldName & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & " Alotted Task minutes " & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).WaypointsList(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInTask).ExtraTaskTimeMin & Chr(13) & Chr(10)
-                    CaseFoundJummy = True
+                    LineWritten = True
                 End If
-                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.NOTASK) Or WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.InTransit) And CaseFoundJummy = False Then
+                If WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.NOTASK) Or WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.InTransit) And LineWritten = False Then
                     Arft = "Passing"
                     ' Waypoints are printed 1-based, e.g. WhereInTask 2 prints "Waypoint 3".
                     txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " " & Arft & " Waypoint " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInTask + 1 & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & Chr(13) & Chr(10)
                 Else
-                    If CaseFoundJummy = False Then
+                    If LineWritten = False Then
                         If Not WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.Equals(ClsRequiredClasses.TaskType.RearmAndOrRefuel) And Not WhatToSaveinpackage.ZuluTimeTaskList(N).LandingAirfield Then
                             txbBrief.Text = txbBrief.Text & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).PlanName & " " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhatTask.ToString & " at Waypoint " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInTask + 1 & " at Zulu " & WhatToSaveinpackage.ZuluTimeTaskList(N).WhenInZuluTime & " Allotted Task minutes " & WhatToSaveinpackage.ListOfAllPlans(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInList).WaypointsList(WhatToSaveinpackage.ZuluTimeTaskList(N).WhereInTask).ExtraTaskTimeMin & Chr(13) & Chr(10)
                         Else
