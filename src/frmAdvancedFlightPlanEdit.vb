@@ -632,7 +632,7 @@ Public Class frmAdvancedFlightPlanEdit
     ''' Returns the plan's own list, not a copy. After a reload it belongs to whatever plan
     ''' GetAircraftFlightPlan returned.
     ''' </summary>
-    Public Function GimmeRadio() As List(Of Aircraft)
+    Public Function GetAircraftOnFlight() As List(Of Aircraft)
         Return ThisAircraftFP.AircraftOnFlight
     End Function
 

@@ -171,9 +171,6 @@ Partial Public Class frmMainMap
     Dim isAircraftSelected As Boolean = False
 
 
-#Region ""
-
-#End Region
     Dim TooltipStringForMapbox As String = "Start by loading a map or a saved file" & vbNewLine &
                                            "click the Ruler button to switch to ruler mode" & vbNewLine &
                                            "draw a Ruler line and setting its correct size" & vbNewLine &

@@ -315,6 +315,4 @@ Partial Public Class frmMainMap
     End Class
 
 #End Region
-#Region "Re-written Windows Generated Code"
-#End Region
 End Class

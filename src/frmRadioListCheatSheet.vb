@@ -7,7 +7,7 @@ Imports ShotgunPinboard.ClsRequiredClasses
 Public Class frmRadioListCheatSheet
     Private Sub frmRadioListCheatSheet_Shown(sender As Object, e As EventArgs) Handles Me.Shown, Me.Activated
         Dim Lines As New List(Of String)
-        Dim Flight As List(Of Aircraft) = frmAdvancedFlightPlanEdit.GimmeRadio()
+        Dim Flight As List(Of Aircraft) = frmAdvancedFlightPlanEdit.GetAircraftOnFlight()
         For Each Jet As Aircraft In Flight
             Lines.Add("#" & Jet.PositionInFormation & " " & Jet.Name & " " & Jet.Nato & " " & Jet.AirCraftCallsign)
             AddSeat(Lines, "Pilot", Jet.Pilot)
