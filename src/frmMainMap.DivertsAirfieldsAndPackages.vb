@@ -308,7 +308,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.FriendlyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If
@@ -324,7 +324,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.EnemyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If
@@ -341,7 +341,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.FriendlyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If
@@ -358,7 +358,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.EnemyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If
@@ -375,7 +375,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 5)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.FriendlyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If
@@ -392,7 +392,7 @@ Partial Public Class frmMainMap
         Dim i As Integer = 0
         While Searching And i <= AllAirVehicles.Count - 1
             If ts.ClickedItem.Text.Equals(AllAirVehicles(i).AircraftName) Then
-                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, 6)
+                Dim ThisNewObject As MapObject = New MapObject(AllAirVehicles(i), RightMouseDownCord, MapObject.TypeOfObjectOne.EnemyAir)
                 MapObjects.Add(ThisNewObject)
                 Searching = False
             End If

@@ -309,9 +309,9 @@ Partial Public Class frmMainMap
 
             ObjectSwitch = MapObjects(B).WhatType
 
-            ' Only types 1 to 6 are handled. Any other WhatType value draws nothing.
+            ' Only the types Smoke to EnemyAir are handled. Any other WhatType value draws nothing.
             Select Case ObjectSwitch
-                Case 1
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.Smoke
 
                     myGraphics.DrawString("S", SmokeDetailsGhostFont, Brushes.Black, New Point(MapObjects(B).ThisMapItemLocation.X - SmokeOffset, MapObjects(B).ThisMapItemLocation.Y - SmokeOffset))
                     ' Shadow effect: the coloured "S" is drawn 1 px right of the black ghost "S"
@@ -321,7 +321,7 @@ Partial Public Class frmMainMap
                         myGraphics.DrawString("S", SmokeDetailsFont, SmokeBrush, New Point(MapObjects(B).ThisMapItemLocation.X - SmokeOffset + 1, MapObjects(B).ThisMapItemLocation.Y - SmokeOffset))
                     End Using
 
-                Case 2
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.Radarspike
                     MySymbol.X = MapObjects(B).ThisMapItemLocation.X - RWRSpikeOffset
                     MySymbol.Y = MapObjects(B).ThisMapItemLocation.Y - RWRSpikeOffset
 
@@ -365,7 +365,7 @@ Partial Public Class frmMainMap
                     myGraphics.DrawLine(DefaultRdrSpikepen, MyFourthBorder, MyfirstBorder)
 
 
-                Case 3
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.Friendly
                     MyThirdBorder.X = MapObjects(B).ThisMapItemLocation.X
                     MyThirdBorder.Y = MapObjects(B).ThisMapItemLocation.Y - 5
                     MySymbol.X = MapObjects(B).ThisMapItemLocation.X - RWRSpikeOffset
@@ -417,7 +417,7 @@ Partial Public Class frmMainMap
                         myGraphics.DrawLine(DefaultFriendlyPen, MyThirdBorder, MyFourthBorder)
 
                     End If
-                Case 4
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.Enemy
                     MyThirdBorder.X = MapObjects(B).ThisMapItemLocation.X
                     MyThirdBorder.Y = MapObjects(B).ThisMapItemLocation.Y - 5
 
@@ -463,7 +463,7 @@ Partial Public Class frmMainMap
                         myGraphics.DrawLine(DefaultEnemyPen, MyFourthBorder, MyThirdBorder)
                     End If
 
-                Case 5
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.FriendlyAir
                     MyfirstBorder.X = MapObjects(B).ThisMapItemLocation.X
                     MyfirstBorder.Y = MapObjects(B).ThisMapItemLocation.Y - 5
 
@@ -500,7 +500,7 @@ Partial Public Class frmMainMap
                     End If
 
 
-                Case 6
+                Case ClsRequiredClasses.MapObject.TypeOfObjectOne.EnemyAir
                     MyfirstBorder.X = MapObjects(B).ThisMapItemLocation.X
                     MyfirstBorder.Y = MapObjects(B).ThisMapItemLocation.Y - 5
 

@@ -552,7 +552,7 @@ Partial Public Class frmMainMap
             If AllAirVehicles(XX).AircraftName = "Fixed Wing" Then
                 ' The value 5 here and 6 in the enemy handler is the only difference between the
                 ' two menu actions.
-                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 5)
+                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, MapObject.TypeOfObjectOne.FriendlyAir)
                 MapObjects.Add(ThisNewObject)
                 NotYetDone = False
             End If
@@ -568,7 +568,7 @@ Partial Public Class frmMainMap
         Dim XX As Integer = 0
         While NotYetDone = True And XX <= AllAirVehicles.Count - 1       'drops the static FW onto the map and locks the AC into the AC so we can call it later
             If AllAirVehicles(XX).AircraftName = "Fixed Wing" Then
-                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, 6)
+                Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, MapObject.TypeOfObjectOne.EnemyAir)
                 MapObjects.Add(ThisNewObject)
                 NotYetDone = False
             End If

@@ -374,7 +374,7 @@ Partial Public Class frmMainMap
 
                 If Mychoice.ClickedItem.Text = AllGroundVehicles(GStruct).AADetails.RWRSymbol Then
 
-                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, 2)
+                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, MapObject.TypeOfObjectOne.Radarspike)
 
                     MapObjects.Add(NewMapObject)
                     SearchForAircraft = False
@@ -402,7 +402,7 @@ Partial Public Class frmMainMap
 
                 If Mychoice.ClickedItem.Text = AllGroundVehicles(GStruct).AADetails.Name Then
 
-                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, 3)
+                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, MapObject.TypeOfObjectOne.Friendly)
 
                     MapObjects.Add(NewMapObject)
                     SearchForAircraft = False
@@ -430,7 +430,7 @@ Partial Public Class frmMainMap
 
                 If Mychoice.ClickedItem.Text = AllGroundVehicles(GStruct).AADetails.Name Then
 
-                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, 4)
+                    Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, MapObject.TypeOfObjectOne.Enemy)
 
                     MapObjects.Add(NewMapObject)
                     SearchForAircraft = False
@@ -456,7 +456,7 @@ Partial Public Class frmMainMap
         While SearchForAircraft And GStruct <= AllGroundVehicles.Count - 1
             If Mychoice.ClickedItem.Text = AllGroundVehicles(GStruct).Type Then
 
-                Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, 3)
+                Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, MapObject.TypeOfObjectOne.Friendly)
 
                 MapObjects.Add(NewMapObject)
                 SearchForAircraft = False
@@ -482,7 +482,7 @@ Partial Public Class frmMainMap
         While SearchForAircraft And GStruct <= AllGroundVehicles.Count - 1
             If Mychoice.ClickedItem.Text = AllGroundVehicles(GStruct).Type Then
 
-                Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, 4)
+                Dim NewMapObject As MapObject = New MapObject(AllGroundVehicles(GStruct), RightMouseDownCord, MapObject.TypeOfObjectOne.Enemy)
 
                 MapObjects.Add(NewMapObject)
                 SearchForAircraft = False
@@ -504,14 +504,14 @@ Partial Public Class frmMainMap
         ' "WP" is not looked up in SmokeColourList and gets a fixed beige marker. Every other
         ' colour passes its list index to the marker.
         If Mychoice.ClickedItem.Text = "WP" Then
-            Dim NewMapObject As MapObject = New MapObject(BrushColour.Beige, RightMouseDownCord, 1, "Willy Pete")
+            Dim NewMapObject As MapObject = New MapObject(BrushColour.Beige, RightMouseDownCord, MapObject.TypeOfObjectOne.Smoke, "Willy Pete")
             MapObjects.Add(NewMapObject)
 
         Else
             While SearchForAircraft And GStruct <= SmokeColourList.Count - 1
                 If Mychoice.ClickedItem.Text = SmokeColourList(GStruct).Name Then
 
-                    Dim NewMapObject As MapObject = New MapObject(GStruct, RightMouseDownCord, 1, SmokeColourList(GStruct).Name)
+                    Dim NewMapObject As MapObject = New MapObject(GStruct, RightMouseDownCord, MapObject.TypeOfObjectOne.Smoke, SmokeColourList(GStruct).Name)
                     MapObjects.Add(NewMapObject)
                     SearchForAircraft = False
 
