@@ -30,10 +30,10 @@ Partial Class frmCreatePilot
         Me.Label1 = New System.Windows.Forms.Label()
         Me.btnSaveToDisk = New System.Windows.Forms.Button()
         Me.txbLarpTitle = New System.Windows.Forms.TextBox()
-        Me.txbPrefferedTailNum = New System.Windows.Forms.TextBox()
+        Me.txbPreferredTailNum = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.cbxPrefferedJob = New System.Windows.Forms.ComboBox()
+        Me.cbxPreferredJob = New System.Windows.Forms.ComboBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
@@ -104,12 +104,12 @@ Partial Class frmCreatePilot
         Me.txbLarpTitle.TabIndex = 19
         Me.txbLarpTitle.Text = "Lt."
         '
-        'txbPrefferedTailNum
+        'txbPreferredTailNum
         '
-        Me.txbPrefferedTailNum.Location = New System.Drawing.Point(125, 82)
-        Me.txbPrefferedTailNum.Name = "txbPrefferedTailNum"
-        Me.txbPrefferedTailNum.Size = New System.Drawing.Size(57, 20)
-        Me.txbPrefferedTailNum.TabIndex = 20
+        Me.txbPreferredTailNum.Location = New System.Drawing.Point(125, 82)
+        Me.txbPreferredTailNum.Name = "txbPreferredTailNum"
+        Me.txbPreferredTailNum.Size = New System.Drawing.Size(57, 20)
+        Me.txbPreferredTailNum.TabIndex = 20
         '
         'Label3
         '
@@ -129,13 +129,13 @@ Partial Class frmCreatePilot
         Me.Label4.TabIndex = 22
         Me.Label4.Text = "Preffered Tail Number:"
         '
-        'cbxPrefferedJob
+        'cbxPreferredJob
         '
-        Me.cbxPrefferedJob.FormattingEnabled = True
-        Me.cbxPrefferedJob.Location = New System.Drawing.Point(125, 109)
-        Me.cbxPrefferedJob.Name = "cbxPrefferedJob"
-        Me.cbxPrefferedJob.Size = New System.Drawing.Size(199, 21)
-        Me.cbxPrefferedJob.TabIndex = 23
+        Me.cbxPreferredJob.FormattingEnabled = True
+        Me.cbxPreferredJob.Location = New System.Drawing.Point(125, 109)
+        Me.cbxPreferredJob.Name = "cbxPreferredJob"
+        Me.cbxPreferredJob.Size = New System.Drawing.Size(199, 21)
+        Me.cbxPreferredJob.TabIndex = 23
         '
         'Label5
         '
@@ -152,10 +152,10 @@ Partial Class frmCreatePilot
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(339, 171)
         Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.cbxPrefferedJob)
+        Me.Controls.Add(Me.cbxPreferredJob)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.txbPrefferedTailNum)
+        Me.Controls.Add(Me.txbPreferredTailNum)
         Me.Controls.Add(Me.txbLarpTitle)
         Me.Controls.Add(Me.btnSaveToDisk)
         Me.Controls.Add(Me.CancelBtn)
@@ -179,9 +179,9 @@ Partial Class frmCreatePilot
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btnSaveToDisk As System.Windows.Forms.Button
     Friend WithEvents txbLarpTitle As System.Windows.Forms.TextBox
-    Friend WithEvents txbPrefferedTailNum As System.Windows.Forms.TextBox
+    Friend WithEvents txbPreferredTailNum As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents cbxPrefferedJob As System.Windows.Forms.ComboBox
+    Friend WithEvents cbxPreferredJob As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
 End Class

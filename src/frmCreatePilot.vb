@@ -9,31 +9,31 @@ Public Class frmCreatePilot
     Private Pilot As AssignedPilot
 
     Private Sub frmCreatePilot_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        cbxPrefferedJob.Items.Add(DriverJob.Pilot)
-        cbxPrefferedJob.Items.Add(DriverJob.CoPilot)
-        cbxPrefferedJob.Items.Add(DriverJob.WZO)
-        cbxPrefferedJob.Items.Add(DriverJob.RIO)
-        cbxPrefferedJob.Items.Add(DriverJob.YeahSurePiLOt)
-        cbxPrefferedJob.Items.Add(DriverJob.TheGuyInTheBack)
+        cbxPreferredJob.Items.Add(DriverJob.Pilot)
+        cbxPreferredJob.Items.Add(DriverJob.CoPilot)
+        cbxPreferredJob.Items.Add(DriverJob.WZO)
+        cbxPreferredJob.Items.Add(DriverJob.RIO)
+        cbxPreferredJob.Items.Add(DriverJob.YeahSurePiLOt)
+        cbxPreferredJob.Items.Add(DriverJob.TheGuyInTheBack)
         ' Preselecting the first role lets the SelectedIndex check pass without the user choosing
         ' one.
-        cbxPrefferedJob.SelectedIndex = 0
+        cbxPreferredJob.SelectedIndex = 0
     End Sub
 
     Private Sub SaveBtn_Click(sender As Object, e As EventArgs) Handles SaveBtn.Click
 
         ' If any field is empty, or the tail number is not a whole number, the click does nothing
         ' and shows no message.
-        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPrefferedTailNum.Text, Nothing) Then
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPreferredJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPreferredTailNum.Text, Nothing) Then
             btnSaveToDisk.Enabled = False
             Me.SaveBtn.Enabled = False
-            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPreferredJob.SelectedItem, txbLarpTitle.Text, CInt(txbPreferredTailNum.Text))
             frmMainMap.PilotsCreated(Pilot)
             Me.CallTxt.Text = ""
             Me.NmTxt.Text = ""
             ' Reset to the designer's "Lt." default rather than emptied.
             Me.txbLarpTitle.Text = "Lt."
-            Me.txbPrefferedTailNum.Text = ""
+            Me.txbPreferredTailNum.Text = ""
         End If
 
     End Sub
@@ -43,10 +43,10 @@ Public Class frmCreatePilot
     End Sub
 
     Private Sub btnSaveToDisk_Click(sender As Object, e As EventArgs) Handles btnSaveToDisk.Click
-        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPrefferedJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPrefferedTailNum.Text, Nothing) Then
+        If Me.CallTxt.Text <> "" And Me.NmTxt.Text <> "" And Me.cbxPreferredJob.SelectedIndex >= 0 And Me.txbLarpTitle.Text <> "" And Integer.TryParse(Me.txbPreferredTailNum.Text, Nothing) Then
             SaveBtn.Enabled = False
             btnSaveToDisk.Enabled = False
-            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPrefferedJob.SelectedItem, txbLarpTitle.Text, CInt(txbPrefferedTailNum.Text))
+            Pilot = New AssignedPilot(CallTxt.Text, NmTxt.Text, cbxPreferredJob.SelectedItem, txbLarpTitle.Text, CInt(txbPreferredTailNum.Text))
             ' Unlike the plan-only save, title and tail number are kept for the next entry.
             Me.CallTxt.Text = ""
             Me.NmTxt.Text = ""
@@ -67,7 +67,7 @@ Public Class frmCreatePilot
         btnSaveToDisk.Enabled = True
     End Sub
 
-    Private Sub txbPrefferedTailNum_TextChanged(sender As Object, e As EventArgs) Handles txbPrefferedTailNum.TextChanged
+    Private Sub txbPreferredTailNum_TextChanged(sender As Object, e As EventArgs) Handles txbPreferredTailNum.TextChanged
         SaveBtn.Enabled = True
         btnSaveToDisk.Enabled = True
     End Sub

@@ -45,7 +45,7 @@ Partial Class frmMainMap
     Friend WithEvents ToolStripMenuItem7 As ToolStripSeparator
     Friend WithEvents ClearMapToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents MainFormMenuStrip As MenuStrip
-    Friend WithEvents AircaftToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AircraftToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PilotToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents CreatePilotToolStripMenuItem As ToolStripMenuItem
 End Class

@@ -98,8 +98,8 @@ Partial Class frmMainMap
         Me.EditSavedPlansToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PlanOverviewCreateBriefToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AdvancedFlightPlanDetailsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DeletMapMarkersAndDivertsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AircaftToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteMapMarkersAndDivertsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AircraftToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CreateCustomAndSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LoadCustomAircraftToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PilotToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -896,7 +896,7 @@ Partial Class frmMainMap
         '
         'MainFormMenuStrip
         '
-        Me.MainFormMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LoadToolStripMenuItem, Me.EditToolStripMenuItem1, Me.AircaftToolStripMenuItem, Me.PilotToolStripMenuItem, Me.AddCreateMapAirfieldsToolStripMenuItem, Me.AboutToolStripMenuItem, Me.CreateToolStripMenuItem1})
+        Me.MainFormMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LoadToolStripMenuItem, Me.EditToolStripMenuItem1, Me.AircraftToolStripMenuItem, Me.PilotToolStripMenuItem, Me.AddCreateMapAirfieldsToolStripMenuItem, Me.AboutToolStripMenuItem, Me.CreateToolStripMenuItem1})
         Me.MainFormMenuStrip.Location = New System.Drawing.Point(0, 0)
         Me.MainFormMenuStrip.Name = "MainFormMenuStrip"
         Me.MainFormMenuStrip.Size = New System.Drawing.Size(1312, 24)
@@ -905,7 +905,7 @@ Partial Class frmMainMap
         '
         'EditToolStripMenuItem1
         '
-        Me.EditToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditSavedPlansToolStripMenuItem, Me.PlanOverviewCreateBriefToolStripMenuItem, Me.AdvancedFlightPlanDetailsToolStripMenuItem, Me.DeletMapMarkersAndDivertsToolStripMenuItem})
+        Me.EditToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditSavedPlansToolStripMenuItem, Me.PlanOverviewCreateBriefToolStripMenuItem, Me.AdvancedFlightPlanDetailsToolStripMenuItem, Me.DeleteMapMarkersAndDivertsToolStripMenuItem})
         Me.EditToolStripMenuItem1.Name = "EditToolStripMenuItem1"
         Me.EditToolStripMenuItem1.Size = New System.Drawing.Size(39, 20)
         Me.EditToolStripMenuItem1.Text = "Edit"
@@ -931,19 +931,19 @@ Partial Class frmMainMap
         Me.AdvancedFlightPlanDetailsToolStripMenuItem.Size = New System.Drawing.Size(241, 22)
         Me.AdvancedFlightPlanDetailsToolStripMenuItem.Text = "Advanced Flight Plan Details"
         '
-        'DeletMapMarkersAndDivertsToolStripMenuItem
+        'DeleteMapMarkersAndDivertsToolStripMenuItem
         '
-        Me.DeletMapMarkersAndDivertsToolStripMenuItem.Enabled = False
-        Me.DeletMapMarkersAndDivertsToolStripMenuItem.Name = "DeletMapMarkersAndDivertsToolStripMenuItem"
-        Me.DeletMapMarkersAndDivertsToolStripMenuItem.Size = New System.Drawing.Size(241, 22)
-        Me.DeletMapMarkersAndDivertsToolStripMenuItem.Text = "Delete Map Markers and Diverts"
+        Me.DeleteMapMarkersAndDivertsToolStripMenuItem.Enabled = False
+        Me.DeleteMapMarkersAndDivertsToolStripMenuItem.Name = "DeleteMapMarkersAndDivertsToolStripMenuItem"
+        Me.DeleteMapMarkersAndDivertsToolStripMenuItem.Size = New System.Drawing.Size(241, 22)
+        Me.DeleteMapMarkersAndDivertsToolStripMenuItem.Text = "Delete Map Markers and Diverts"
         '
-        'AircaftToolStripMenuItem
+        'AircraftToolStripMenuItem
         '
-        Me.AircaftToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CreateCustomAndSaveToolStripMenuItem, Me.LoadCustomAircraftToolStripMenuItem})
-        Me.AircaftToolStripMenuItem.Name = "AircaftToolStripMenuItem"
-        Me.AircaftToolStripMenuItem.Size = New System.Drawing.Size(58, 20)
-        Me.AircaftToolStripMenuItem.Text = "Aircraft"
+        Me.AircraftToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CreateCustomAndSaveToolStripMenuItem, Me.LoadCustomAircraftToolStripMenuItem})
+        Me.AircraftToolStripMenuItem.Name = "AircraftToolStripMenuItem"
+        Me.AircraftToolStripMenuItem.Size = New System.Drawing.Size(58, 20)
+        Me.AircraftToolStripMenuItem.Text = "Aircraft"
         '
         'CreateCustomAndSaveToolStripMenuItem
         '

@@ -538,9 +538,9 @@ Partial Public Class frmMainMap
 
         End If
         If MapObjects.Count > 0 Or MapConcepts.Count > 0 Or MapWaypoints.Count > 0 Or ThisAircraftFP.DivertLegsList.Count > 0 Then
-            DeletMapMarkersAndDivertsToolStripMenuItem.Enabled = True
+            DeleteMapMarkersAndDivertsToolStripMenuItem.Enabled = True
         Else
-            DeletMapMarkersAndDivertsToolStripMenuItem.Enabled = False
+            DeleteMapMarkersAndDivertsToolStripMenuItem.Enabled = False
         End If
         If Not isinCreateAirfieldsMode Then
             If isEditingAPlan = True Then
@@ -620,7 +620,7 @@ Partial Public Class frmMainMap
         ZoominBtn.Enabled = Toggle
         ZoomOutBtn.Enabled = Toggle
         LoadToolStripMenuItem.Enabled = Toggle
-        AircaftToolStripMenuItem.Enabled = Toggle
+        AircraftToolStripMenuItem.Enabled = Toggle
         PilotToolStripMenuItem.Enabled = Toggle
         AdvancedFlightPlanDetailsToolStripMenuItem.Enabled = Toggle
         PlanOverviewCreateBriefToolStripMenuItem.Enabled = Toggle

@@ -334,7 +334,7 @@ Partial Public Class frmMainMap
         AdvancedFlightPlanDetails()
     End Sub
 
-    Private Sub DeletMapMarkersAndDivertsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeletMapMarkersAndDivertsToolStripMenuItem.Click
+    Private Sub DeleteMapMarkersAndDivertsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMapMarkersAndDivertsToolStripMenuItem.Click
         DeleteMapMarkersAndDiverts()
     End Sub
 

@@ -346,15 +346,15 @@ Partial Public Class frmMainMap
     Public Sub UpdateUsableAircraftInAircraftMenu()
         ' The two fixed items are added back first, so aircraft entries always start at menu index
         ' 2, in AllAircraft order.
-        AircaftToolStripMenuItem.DropDownItems.Clear()
-        AircaftToolStripMenuItem.DropDownItems.Add(CreateCustomAndSaveToolStripMenuItem)
-        AircaftToolStripMenuItem.DropDownItems.Add(LoadCustomAircraftToolStripMenuItem)
+        AircraftToolStripMenuItem.DropDownItems.Clear()
+        AircraftToolStripMenuItem.DropDownItems.Add(CreateCustomAndSaveToolStripMenuItem)
+        AircraftToolStripMenuItem.DropDownItems.Add(LoadCustomAircraftToolStripMenuItem)
         For Loopitemsandvariables As Integer = 0 To AllAircraft.Count - 1
             ' An aircraft whose callsign is "None" is listed without a callsign.
             If Not AllAircraft(Loopitemsandvariables).AirCraftCallsign = "None" Then
-                AircaftToolStripMenuItem.DropDownItems.Add(AllAircraft(Loopitemsandvariables).Name & " " & AllAircraft(Loopitemsandvariables).Nato & " " & AllAircraft(Loopitemsandvariables).AirCraftCallsign)
+                AircraftToolStripMenuItem.DropDownItems.Add(AllAircraft(Loopitemsandvariables).Name & " " & AllAircraft(Loopitemsandvariables).Nato & " " & AllAircraft(Loopitemsandvariables).AirCraftCallsign)
             Else
-                AircaftToolStripMenuItem.DropDownItems.Add(AllAircraft(Loopitemsandvariables).Name & " " & AllAircraft(Loopitemsandvariables).Nato)
+                AircraftToolStripMenuItem.DropDownItems.Add(AllAircraft(Loopitemsandvariables).Name & " " & AllAircraft(Loopitemsandvariables).Nato)
 
             End If
 

@@ -324,7 +324,7 @@ Partial Public Class frmMainMap
     End Sub
 
     'multi item fudges
-    Private Sub AircaftToolStripMenuItem_DropDown_Click(sender As Object, e As EventArgs) Handles AircaftToolStripMenuItem.DropDownItemClicked
+    Private Sub AircraftToolStripMenuItem_DropDown_Click(sender As Object, e As EventArgs) Handles AircraftToolStripMenuItem.DropDownItemClicked
         Dim Mychoice As ToolStripItemClickedEventArgs = DirectCast(e, ToolStripItemClickedEventArgs)
         ' The two fixed menu entries are handled elsewhere. Every other entry names an aircraft.
         If Mychoice.ClickedItem.Text.Equals("Create Custom and Save") = False And Mychoice.ClickedItem.Text.Equals("Load Custom Aircraft") = False Then

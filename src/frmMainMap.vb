@@ -172,7 +172,7 @@ Partial Public Class frmMainMap
     Friend WithEvents EditSavedPlansToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PlanOverviewCreateBriefToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents AdvancedFlightPlanDetailsToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DeletMapMarkersAndDivertsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DeleteMapMarkersAndDivertsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ChbViewLethalRanges As CheckBox
     Friend WithEvents CreateToolStripMenuItem1 As ToolStripMenuItem
 

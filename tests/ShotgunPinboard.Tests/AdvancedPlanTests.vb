@@ -7,7 +7,7 @@ Public Class AdvancedPlanTests
     Private Sub OpenOnAPlan(Optional Roster As AssignedPilot = Nothing)
         Main = MainWindowWithMap()
         If Roster IsNot Nothing Then Run(Sub() Main.PilotsCreated(Roster))
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(2).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         For Each Where In {New Point(100, 100), New Point(300, 100), New Point(300, 300), New Point(500, 300)}
             RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))

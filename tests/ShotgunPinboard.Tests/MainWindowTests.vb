@@ -55,7 +55,7 @@ Public Class MainWindowTests
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         AddWaypoints(Main, New Point(100, 100), New Point(300, 100))
         Dim Catalogue As List(Of Aircraft) = Peek(Main, "AllAircraft")
-        Dim Entry = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1))
+        Dim Entry = OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems(Main.AircraftToolStripMenuItem.DropDownItems.Count - 1))
         Assert.Equal("Test Jet TJ Viper", Entry.Text)
         Run(Sub() Entry.PerformClick())
         Assert.Equal("Viper", OnUi(Function() Main.GetAircraftFlightPlan().Aircraft.AirCraftCallsign))
@@ -74,7 +74,7 @@ Public Class MainWindowTests
         ' An aircraft with no fuel burn given can be chosen too.
         Run(Sub()
                 Main.TakeNewAircraft(True, "Glider", "G1", 100, 120, 10000, 1000, 500, 0, CrewinAircraft.SingleSeat)
-                Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1).PerformClick()
+                Main.AircraftToolStripMenuItem.DropDownItems(Main.AircraftToolStripMenuItem.DropDownItems.Count - 1).PerformClick()
             End Sub)
         Assert.Equal("Glider", OnUi(Function() Main.GetAircraftFlightPlan().Aircraft.Name))
     End Sub
@@ -205,7 +205,7 @@ Public Class MainWindowTests
     Public Sub OnlyTheLegShortOfFuelIsDrawnInTheWarningColour()
         Dim Main = MainWindowWithMap()
         Run(Sub() Main.TakeNewAircraft(True, "Test Jet", "TJ", 400, 600, 40000, 30000, 2200, 50, CrewinAircraft.SingleSeat))
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(Main.AircraftToolStripMenuItem.DropDownItems.Count - 1).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         AddWaypoints(Main, New Point(100, 300), New Point(700, 300), New Point(800, 350))
         Dim Plan = OnUi(Function() Main.GetAircraftFlightPlan())
@@ -222,7 +222,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub SavedPlanIsEditedAndFinished()
         Dim Main = MainWindowWithMap()
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(2).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         AddWaypoints(Main, New Point(100, 100), New Point(300, 100))
         Run(Sub() Main.FinalizeBtn.PerformClick())
@@ -309,7 +309,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub SavedViewsDrawLabelsOnlyWithData()
         Dim Main = MainWindowWithMap()
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(2).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         AddWaypoints(Main, New Point(100, 300), New Point(300, 300))
         Run(Sub() Main.FinalizeBtn.PerformClick())

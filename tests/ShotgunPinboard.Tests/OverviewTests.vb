@@ -3,7 +3,7 @@ Public Class OverviewTests
 
     ''' <summary>Saves a plan of the given waypoints for the first catalogue aircraft; Setup runs on the plan first.</summary>
     Private Sub SavePlan(Setup As Action(Of AircraftFlightplan), ParamArray Points() As Point)
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(2).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         For Each Where In Points
             RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))

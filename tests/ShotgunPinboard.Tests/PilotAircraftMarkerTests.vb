@@ -10,7 +10,7 @@ Public Class PilotAircraftMarkerTests
         Run(Sub()
                 Create.CallTxt.Text = "Ice"
                 Create.NmTxt.Text = "Ice Smith"
-                Create.txbPrefferedTailNum.Text = "1O1"
+                Create.txbPreferredTailNum.Text = "1O1"
                 Create.SaveBtn.PerformClick()
                 Create.btnSaveToDisk.PerformClick()
             End Sub)
@@ -19,8 +19,8 @@ Public Class PilotAircraftMarkerTests
             Run(Sub()
                     Create.CallTxt.Text = Entry.Item1
                     Create.NmTxt.Text = Entry.Item1 & " Smith"
-                    Create.cbxPrefferedJob.SelectedItem = Entry.Item2
-                    Create.txbPrefferedTailNum.Text = "101"
+                    Create.cbxPreferredJob.SelectedItem = Entry.Item2
+                    Create.txbPreferredTailNum.Text = "101"
                     If Entry.Item3 Is Nothing Then
                         Create.SaveBtn.PerformClick()
                     Else
@@ -48,7 +48,7 @@ Public Class PilotAircraftMarkerTests
         Run(Sub() Main.CreateCustomAndSaveToolStripMenuItem.PerformClick())
         Pump()
         FilesToChoose.Enqueue(File)
-        Dim Before = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count)
+        Dim Before = OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems.Count)
         ' Text in a number box that is not a number is reported and nothing is made.
         Run(Sub()
                 Dim Create = Forms.frmCreateNewAircraft
@@ -58,7 +58,7 @@ Public Class PilotAircraftMarkerTests
                 Create.btnSaveAircraft.PerformClick()
             End Sub)
         Assert.Equal("Speeds, ceiling, weight, fuel and PPM take numbers only", Messages.Last)
-        Assert.Equal(Before, OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count))
+        Assert.Equal(Before, OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems.Count))
         Run(Sub()
                 Dim Create = Forms.frmCreateNewAircraft
                 Create.txbCruise.Text = "480"
@@ -67,7 +67,7 @@ Public Class PilotAircraftMarkerTests
                 Create.cmbHowManySpots.SelectedIndex = 1
                 Create.btnSaveAircraft.PerformClick()
             End Sub)
-        Dim Items = OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList())
+        Dim Items = OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList())
         Assert.Equal("Phantom F-4E Ghost", Items.Last)
         Assert.True(IO.File.Exists(File))
     End Sub
@@ -87,7 +87,7 @@ Public Class PilotAircraftMarkerTests
             RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))
         Next
         RightClickAndChoose(Main, New Point(400, 400), Main.AddDivertToLegToolStripMenuItem)
-        Run(Sub() Main.DeletMapMarkersAndDivertsToolStripMenuItem.PerformClick())
+        Run(Sub() Main.DeleteMapMarkersAndDivertsToolStripMenuItem.PerformClick())
         Pump()
         Dim Markers = OnUi(Function() Forms.frmMapMarkers)
         Run(Sub()
@@ -113,8 +113,8 @@ Public Class PilotAircraftMarkerTests
     <Fact>
     Public Sub AContactAloneEnablesDeleteMapMarkersAndDiverts()
         Dim Main = MainWindowWithMap()
-        Assert.False(OnUi(Function() Main.DeletMapMarkersAndDivertsToolStripMenuItem.Enabled))
+        Assert.False(OnUi(Function() Main.DeleteMapMarkersAndDivertsToolStripMenuItem.Enabled))
         RightClickAndChoose(Main, New Point(100, 300), OnUi(Function() Main.FForcesToolStripMenuItem.DropDownItems(0)))
-        Assert.True(OnUi(Function() Main.DeletMapMarkersAndDivertsToolStripMenuItem.Enabled))
+        Assert.True(OnUi(Function() Main.DeleteMapMarkersAndDivertsToolStripMenuItem.Enabled))
     End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class SaveLoadTests
         RightClickAndChoose(Main, New Point(350, 300), Main.AddMapNotesToolStripMenuItem)
         Run(Sub() Main.txbMapConcept.Text = "SAM ring")
         Press(Main.txbMapConcept, ChrW(13))
-        Run(Sub() Main.AircaftToolStripMenuItem.DropDownItems(2).PerformClick())
+        Run(Sub() Main.AircraftToolStripMenuItem.DropDownItems(2).PerformClick())
         Run(Sub() Main.StartFlightPlanBtn.PerformClick())
         For Each Where In {New Point(100, 100), New Point(300, 100), New Point(600, 500), New Point(700, 500)}
             RightClickAndChoose(Main, Where, Main.RightClickContextMenu.Items(0))
@@ -122,11 +122,11 @@ Public Class SaveLoadTests
         FilesToChoose.Enqueue(OneAircraft)
         Run(Sub() Main.LoadCustomAircraftToolStripMenuItem.PerformClick())
         Assert.Equal(Builtin + 1, Catalogue().Count)
-        Assert.Equal("Huey UH-1", OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems(Main.AircaftToolStripMenuItem.DropDownItems.Count - 1).Text))
+        Assert.Equal("Huey UH-1", OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems(Main.AircraftToolStripMenuItem.DropDownItems.Count - 1).Text))
         FilesToChoose.Enqueue(Package)
         Run(Sub() Main.LoadCustomAircraftToolStripMenuItem.PerformClick())
         Assert.Equal(PackageSize, Catalogue().Count)
-        Assert.Equal(PackageSize + 2, OnUi(Function() Main.AircaftToolStripMenuItem.DropDownItems.Count))
+        Assert.Equal(PackageSize + 2, OnUi(Function() Main.AircraftToolStripMenuItem.DropDownItems.Count))
     End Sub
 
     <Fact>

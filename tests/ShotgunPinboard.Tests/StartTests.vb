@@ -5,7 +5,7 @@ Public Class StartTests
         Run(Sub()
                 Assert.True(Directory.Exists(Path.Combine(Application.StartupPath, "Saved Packages")))
                 Assert.Equal("ShotgunPinboard", Main.Text)
-                Assert.True(Main.AircaftToolStripMenuItem.DropDownItems.Count > 2)
+                Assert.True(Main.AircraftToolStripMenuItem.DropDownItems.Count > 2)
                 Assert.True(Main.FForcesToolStripMenuItem.DropDownItems.Count > 0)
                 Assert.Equal(7, Main.SmokeToolStripMenuItem.DropDownItems.Count)
                 Assert.Equal("Ready to Load a map", Main.lblMode.Text)
