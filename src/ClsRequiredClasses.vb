@@ -1748,8 +1748,7 @@ Public Class ClsRequiredClasses
         Public Function CreateClone()
             ' Copies specs and callsign only. Pilots, crew, current fuel and formation position
             ' start fresh on the clone.
-            Dim Clone As New Aircraft(FixedWing, AName, ANato, ACSpeed, AMSpeed, ACeilingFt, AMaxWeightLbs, AMaxFuelLbs, AveragePPM, CSign, HowManySpots)
-            Return Clone
+            Return New Aircraft(FixedWing, AName, ANato, ACSpeed, AMSpeed, ACeilingFt, AMaxWeightLbs, AMaxFuelLbs, AveragePPM, CSign, HowManySpots)
         End Function
 
     End Class
