@@ -550,7 +550,7 @@ Partial Public Class frmMainMap
         ' but the map still repaints.
         While NotYetDone = True And XX <= AllAirVehicles.Count - 1       'drops the static FW onto the map and locks the AC into the AC so we can call it later
             If AllAirVehicles(XX).AircraftName = "Fixed Wing" Then
-                ' The value 5 here and 6 in the enemy handler is the only difference between the
+                ' FriendlyAir here and EnemyAir in the enemy handler is the only difference between the
                 ' two menu actions.
                 Dim ThisNewObject As New MapObject(AllAirVehicles(XX), RightMouseDownCord, MapObject.TypeOfObjectOne.FriendlyAir)
                 MapObjects.Add(ThisNewObject)

@@ -226,18 +226,18 @@ Partial Public Class frmMainMap
                 Dim FlightTotalHoursAtCruise As Integer = CInt(FlightTotalMinutesAtCruise / 60)
                 Dim WholeMinutes As Integer = FlightTotalMinutesAtCruise Mod 60
 
-                Dim FF As Integer
+                Dim StartingFuel As Integer
                 ' A current fuel of zero is taken to mean a full tank at FuelCapacityLbs.
                 If ThisAircraftFP.Aircraft.CurrentFuel = 0 Then
-                    FF = ThisAircraftFP.Aircraft.FuelCapacityLbs
+                    StartingFuel = ThisAircraftFP.Aircraft.FuelCapacityLbs
                 Else
-                    FF = ThisAircraftFP.Aircraft.CurrentFuel
+                    StartingFuel = ThisAircraftFP.Aircraft.CurrentFuel
                 End If
 
                 ArrivalLbl.Text = "Flight Time @" & ThisAircraftFP.Aircraft.CruiseSpeed & "Kn:" & FlightTotalMinutesAtCruise & "Min Planned Speed Time: " & PredictiveArrivalTime & "Min + Task Time: " & PredictiveTaskTime & "Min"
                 ' Endurance is fuel divided by pounds per minute. For example, 6000 lbs at 50 PPM
                 ' gives 120 minutes.
-                FFTimeLbl.Text = FF & "Lbs @" & ThisAircraftFP.Aircraft.FuelPPM & "PPM: " & Math.Round((FF / ThisAircraftFP.Aircraft.FuelPPM), 0) & "Min"
+                FFTimeLbl.Text = StartingFuel & "Lbs @" & ThisAircraftFP.Aircraft.FuelPPM & "PPM: " & Math.Round((StartingFuel / ThisAircraftFP.Aircraft.FuelPPM), 0) & "Min"
 
             Else
                 ArrivalLbl.Text = "Est Arrival Time: " & PredictiveArrivalTime & "Min"
